@@ -1,0 +1,352 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Web;
+using System.Web.Mvc;
+using Clinic.Models;
+
+namespace Clinic.Controllers
+{
+    public class AdminController : Controller
+    {
+        private static string ImageName;
+        public ActionResult Index()
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            List<int> result = new List<int>();
+            result.Add(_db.Users.Count());
+            result.Add(_db.Doctors.Count());
+            result.Add(_db.Patients.Count());
+
+            return View(result);
+        }
+        public ActionResult about()
+        {
+            return View();
+        }
+
+        public ActionResult doctors()
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            return View(_db.Doctors.ToList());
+        }
+
+        public ActionResult service()
+        {
+            return View();
+        }
+
+        public ActionResult contacts()
+        {
+
+            return View();
+        }
+        public ActionResult Reports()
+        {
+
+            return View();
+        }
+
+        public ActionResult AddPatient()
+        {
+
+            return View();
+        }
+
+        public ActionResult PatientAdd(string Name, string Age, string Phone, string Address)
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            Patient P = new Patient();
+
+
+            P.Name = Name;
+            P.Age = Age;
+            P.Phone = Phone;
+            P.Address = Address;
+
+
+            _db.Patients.Add(P);
+            _db.SaveChanges();
+
+            return Redirect("/Admin/Index");
+        }
+
+        public ActionResult AddDoctor()
+        {
+
+            return View();
+        }
+
+        [HttpPost]
+        public ActionResult DoctorAdd(string Name, string Age, string Phone, string Address, string Specialty, string Info)
+        {
+
+            ClinicEntities1 _db = new ClinicEntities1();
+            Doctor D = new Doctor();
+            ViewBag.Title = "DoctorDetails";
+
+            D.Name = Name;
+            D.Age = Age;
+            D.Phone = Phone;
+            D.Address = Address;
+            D.Specialty = Specialty;
+            D.Info = Info;
+            D.Pic = ImageName;
+
+
+
+            _db.Doctors.Add(D);
+            _db.SaveChanges();
+
+            return Redirect("/Admin/Index");
+        }
+
+        public ActionResult AddImage()
+        {
+
+            var pic = Request["picture"];
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            for (int i = 0; i < Request.Files.Count; i++)
+            {
+                var image = Request.Files[i];
+                var fileName = System.IO.Path.GetFileName(image.FileName);
+                image.SaveAs(Server.MapPath("~\\Files\\" + fileName));
+
+                ViewBag.img = fileName;
+                ImageName = fileName;
+            }
+
+            return View("AddDoctor");
+        }
+
+        public ActionResult DeletePatient()
+        {
+            return View();
+        }
+
+        public ActionResult PatientDelete(int ID)
+        {
+
+            Patient P = null;
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            try
+            {
+                P = _db.Patients.First(obj => obj.Id == ID);
+                _db.Patients.Remove(P);
+                _db.SaveChanges();
+
+                return View("DeletePatient", P);
+            }
+            catch (Exception ex)
+            {
+
+                return View("/Admin/Index", P);
+            }
+        }
+
+        public ActionResult DeleteDoctor()
+        {
+            return View();
+        }
+
+        public ActionResult DoctorDelete(int ID)
+        {
+
+            Doctor D = null;
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            try
+            {
+                D = _db.Doctors.First(obj => obj.Id == ID);
+                _db.Doctors.Remove(D);
+                _db.SaveChanges();
+
+                return View("DeleteDoctor", D);
+            }
+            catch (Exception ex)
+            {
+                return View("/Admin/Index", D);
+            }
+        }
+
+
+        public ActionResult UpdatePatient()
+        {
+            return View();
+        }
+
+        public ActionResult PatientUpdate(Patient p)
+        {
+
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            try
+            {
+
+                var obj = _db.Patients.First(x => x.Id == p.Id);
+                if (p.Phone != null)
+                {
+                    obj.Phone = p.Phone;
+                }
+                if (p.Address != null)
+                {
+                    obj.Address = p.Address;
+                }
+
+                _db.Entry(obj).State = System.Data.EntityState.Modified;
+                _db.SaveChanges();
+                return RedirectToAction("UpdatePatient");
+            }
+            catch (Exception ex)
+            {
+                ViewBag.Invalid = "wrong";
+                return View("UpdatePatient");
+            }
+        }
+
+        public ActionResult UpdateDoctor()
+        {
+            return View();
+        }
+
+        public ActionResult DoctorUpdate(Doctor d)
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+            try
+            {
+
+                var obj = _db.Doctors.First(x => x.Id == d.Id);
+                if (d.Phone != null)
+                {
+                    obj.Phone = d.Phone;
+                }
+                if (d.Address != null)
+                {
+                    obj.Address = d.Address;
+                }
+                if (d.Info != null)
+                {
+                    obj.Info = d.Info;
+                }
+                _db.Entry(obj).State = System.Data.EntityState.Modified;
+                _db.SaveChanges();
+                return Redirect("UpdateDoctor");
+            }
+            catch (Exception ex)
+            {
+                ViewBag.Invalid = "wrong";
+                return View("UpdateDoctor");
+            }
+        }
+
+        public ActionResult DeleteUser()
+        {
+            return View();
+        }
+
+        public ActionResult UserDelete(int ID)
+        {
+
+            User P = null;
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            try
+            {
+                P = _db.Users.First(obj => obj.Id == ID);
+                _db.Users.Remove(P);
+                _db.SaveChanges();
+
+                return View("ViewUser");
+            }
+            catch (Exception ex)
+            {
+
+                return View("Index");
+            }
+        }
+
+
+        public ActionResult SignOut()
+        {
+
+
+            return Redirect("/Home/Index");
+
+
+        }
+        public ActionResult ViewPatients()
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            return View(_db.Patients.ToList());
+        }
+        public ActionResult ViewUsers()
+        {
+            ClinicEntities1 _db = new ClinicEntities1();
+
+            return View(_db.Users.ToList());
+        }
+
+        public ActionResult Message()
+        {
+            ClinicEntities1 db = new ClinicEntities1();
+
+            return View(db.Inboxes.ToList());
+        }
+
+        public ActionResult DeleteMessage(int id)
+        {
+            ClinicEntities1 db = new ClinicEntities1();
+
+            var result = db.Inboxes.First(it => it.Id == id);
+
+
+            db.Inboxes.Remove(result);
+            db.SaveChanges();
+
+            return RedirectToAction("Message");
+        }
+        public ActionResult SendMsg()
+        {
+
+            return View();
+        }
+
+        public ActionResult Reply()
+        {
+
+            return Redirect("SendMsg");
+        }
+
+        public ActionResult SendMsgs(int id, string inbox)
+        {
+            ClinicEntities1 db = new ClinicEntities1();
+            Uinbox NewS = new Uinbox();
+
+            NewS.Userid = id;
+            NewS.uMessage = inbox;
+            NewS.date = DateTime.Now.ToString();
+
+            db.Uinboxes.Add(NewS);
+            db.SaveChanges();
+
+            return Redirect("Index");
+
+        }
+
+        public ActionResult DoctorDetails(int id)
+        {
+
+            ClinicEntities1 db = new ClinicEntities1();
+            var result = db.Doctors.First(x => x.Id == id);
+
+            return View(result);
+        }
+
+    }
+}

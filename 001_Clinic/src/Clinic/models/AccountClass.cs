@@ -1,0 +1,8 @@
+using System.Web;
+
+namespace Clinic.Models
+{
+    public class AccountClass : IAccount
+    {
+    }
+}
