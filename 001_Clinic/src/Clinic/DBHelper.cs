@@ -29,9 +29,10 @@ namespace clinic
 
         }
 
-        public DBHelper(string server, string username, string password, string dbname)
+        public DBHelper(string server, string username, string password, string dbname, string port = "3306")
         {
             _server = server;
+            _port = port;
             _username = username;
             _password = password;
             _dbname = dbname;
@@ -124,7 +125,7 @@ namespace clinic
 
         private void BuildConnectionString()
         {
-            _connectionstring = String.Format("SERVER={0};USER={1};PORT=3306;PWD={2};DATABASE={3}", _server, _username, _password, _dbname);
+            _connectionstring = String.Format("SERVER={0};USER={1};PORT={4};PWD={2};DATABASE={3};CharSet=utf8mb4", _server, _username, _password, _dbname, _port);
             return;
         }
     }

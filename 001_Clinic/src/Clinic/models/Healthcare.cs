@@ -46,7 +46,7 @@ namespace clinic.models
                 DataRow row = Symptom.get_symptom_id(symptom_code);
                 if(row==null)
                     return;
-                string sql = "insert  into healthcare  values(null   ,\"" + AccountLogin.AccountID + "\"   ,\"\"   ,\"" + escape(symptom_code) + "\"   ,\"0\"   ,\"F\"  ) ";
+                string sql = "insert  into healthcare(healthcare_id, employee_id, healthcare_desc, symptom_code, service_charge, healthcare_status)  values(null   ,\"" + AccountLogin.AccountID + "\"   ,\"\"   ,\"" + escape(symptom_code) + "\"   ,\"0\"   ,\"F\"  ) ";
                 DBHelper.exec(sql);
             }
         }

@@ -6,10 +6,8 @@ using System.Drawing;
 using System.Windows.Forms;
 using System.Drawing.Printing;
 
-using DevComponents.AdvTree;
 using DevComponents.DotNetBar;
 using DevComponents.DotNetBar.Controls;
-using DevComponents.DotNetBar.Schedule;
 
 using MySql.Data.MySqlClient;
 
@@ -582,6 +580,10 @@ namespace clinic.forms.inspect
                     service_charge = Convert.ToDouble(this._serviceChagre.Value);
                     models.Sale.add_service_charge(this.symptom_code, sale_code, this._serviceChagre.Value.ToString());
                 }
+                else
+                {
+                    DBHelper.exec("delete from servicecharge where symptom_code=@symptom_code", new MySqlParameter("@symptom_code", this.symptom_code));
+                }
                 string sql2 = "";
                 // Deleting the detail rows before reinserting keeps the saved lines equal to the
                 // grid. A failed insert in the loop below leaves that line missing.
@@ -701,9 +703,8 @@ namespace clinic.forms.inspect
 				{
 					' '
 				});
-                // Reads the night count from the first word of lbldays. If the box was ticked but
-                // the dates were never computed, the label holds only spaces, the first word is
-                // empty, and Convert.ToInt32 throws.
+                // Reads the night count from the first word of lbldays, which CheckDateDiff fills
+                // when the box is ticked or the start date changes.
                 int numDays = Convert.ToInt32(days[0]);
                 float overnight = (float)numDays * 300f;
                 string sql = "select * from overnight where  symptom_code='" + MySqlHelper.EscapeString(this.symptom_code) + "'  ";
@@ -728,7 +729,8 @@ namespace clinic.forms.inspect
 
         private void dateTimePicker1_ValueChanged(object sender, EventArgs e)
         {
-
+            this.CheckDateDiff(this.dateTimePicker1.Value, DateTime.Now);
+            this.cale_sale_total_service();
         }
 
         private void buttonX3_Click_1(object sender, EventArgs e)
@@ -751,6 +753,7 @@ namespace clinic.forms.inspect
         private void checkBoxNumDays_CheckedChanged(object sender, EventArgs e)
         {
             this.CheckTimePicker();
+            this.dateTimePicker1_ValueChanged(sender, e);
         }
 
         /// <summary>
@@ -766,7 +769,7 @@ namespace clinic.forms.inspect
                 string path = this.openFileDialog1.FileName;
                 string[] filename = path.Split(new char[]
                 {
-                    '\\'
+                    '\\', '/'
                 });
                 try
                 {
