@@ -4,6 +4,7 @@ using System.Web;
 using Microsoft.Web.Infrastructure.DynamicModuleHelper;
 using Ninject;
 using Ninject.Web.Common;
+using System.Web.Mvc;
 using Clinic.Models;
 
 [assembly: WebActivatorEx.PreApplicationStartMethod(typeof(Clinic.App_Start.NinjectWebCommon), "Start")]
@@ -64,6 +65,7 @@ namespace Clinic.App_Start
             kernel.Bind<IHome>().To<HomeClass>();
             kernel.Bind<IAdmin>().To<AdminClass>();
             kernel.Bind<IAccount>().To<AccountClass>();
+            DependencyResolver.SetResolver(new NinjectDependencyResolver(kernel));
            
 
         }        

@@ -111,7 +111,7 @@ namespace Clinic.Controllers
             ClinicEntities1 _db = new ClinicEntities1();
             var file = Request.Files[0];
             var Filename = System.IO.Path.GetFileName(file.FileName);
-            file.SaveAs(Server.MapPath("~\\Files\\" + Filename));
+            file.SaveAs(Server.MapPath("~/Files/" + Filename));
             var Serverpath = Filename.ToString();
 
 

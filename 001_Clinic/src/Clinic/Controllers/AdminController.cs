@@ -114,7 +114,7 @@ namespace Clinic.Controllers
             {
                 var image = Request.Files[i];
                 var fileName = System.IO.Path.GetFileName(image.FileName);
-                image.SaveAs(Server.MapPath("~\\Files\\" + fileName));
+                image.SaveAs(Server.MapPath("~/Files/" + fileName));
 
                 ViewBag.img = fileName;
                 ImageName = fileName;
@@ -145,7 +145,7 @@ namespace Clinic.Controllers
             catch (Exception ex)
             {
 
-                return View("/Admin/Index", P);
+                return RedirectToAction("Index");
             }
         }
 
@@ -170,7 +170,7 @@ namespace Clinic.Controllers
             }
             catch (Exception ex)
             {
-                return View("/Admin/Index", D);
+                return RedirectToAction("Index");
             }
         }
 
@@ -198,7 +198,7 @@ namespace Clinic.Controllers
                     obj.Address = p.Address;
                 }
 
-                _db.Entry(obj).State = System.Data.EntityState.Modified;
+                _db.Entry(obj).State = System.Data.Entity.EntityState.Modified;
                 _db.SaveChanges();
                 return RedirectToAction("UpdatePatient");
             }
@@ -233,7 +233,7 @@ namespace Clinic.Controllers
                 {
                     obj.Info = d.Info;
                 }
-                _db.Entry(obj).State = System.Data.EntityState.Modified;
+                _db.Entry(obj).State = System.Data.Entity.EntityState.Modified;
                 _db.SaveChanges();
                 return Redirect("UpdateDoctor");
             }
@@ -261,12 +261,12 @@ namespace Clinic.Controllers
                 _db.Users.Remove(P);
                 _db.SaveChanges();
 
-                return View("ViewUser");
+                return RedirectToAction("ViewUsers");
             }
             catch (Exception ex)
             {
 
-                return View("Index");
+                return RedirectToAction("Index");
             }
         }
 

@@ -1,0 +1,6 @@
+namespace Clinic.Models
+{
+    public interface IAdmin
+    {
+    }
+}
