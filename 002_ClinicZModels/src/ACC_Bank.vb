@@ -12,10 +12,10 @@ Public Class ACC_Bank
         Z_Name_Table = "ACC_Bank"
         Z_Name_PK = "Code_Bank"
         Z_Name_Caption = "Name_Bank"
-        Z_Name_Form = "frm_S_Bank"
+        Z_Name_Form = "Form_ACC_Bank"
         ' Of the three accounting types here, only this one sets IS_Editable.
         IS_Editable = True
-        Z_Category = category.Accounting
+        Z_Category = category.ACC
     End Sub
 
     Public Property Code_Bank As New V_Object("Code_Bank", "کد حساب بانکی", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Show)

@@ -12,8 +12,8 @@ Public Class ACC_Cashier
         ' example, "A" and "B" give "A B". It only works where the caption is placed into query
         ' text, and renaming either field means updating this string.
         Z_Name_Caption = "Name_Cashier + ' ' + Fame_Cashier"
-        Z_Name_Form = "form_S_Cashier"
-        Z_Category = category.Accounting
+        Z_Name_Form = "Form_ACC_Cashier"
+        Z_Category = category.ACC
     End Sub
 
     Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Show)

@@ -17,7 +17,7 @@ Public Class ACC_DepositBank
         ' part is a literal, and Ltrim turns the numeric key into text, so deposit 42 shows as
         ' that literal followed by "42".
         Me.Z_Name_Caption = "'واریز شماره ' + Ltrim(Code_DepositBank)"
-        Me.Z_Name_Form = "frm_SH_DepositBank"
+        Me.Z_Name_Form = "Form_ACC_DepositBank"
         Me.IS_Print = True
         Me.Z_Category = EMVC.Category.Acountant
     End Sub

@@ -14,7 +14,7 @@ Public Class ACC_POS
         Z_Name_PK = "Code_POS"
         Z_Name_Caption = "Name_POS"
         Z_Name_Form = "Form_ACC_POS"
-        Z_Category = category.Accounting
+        Z_Category = category.ACC
     End Sub
     ''' <summary>
     ''' This property must keep the column name given to Z_Name_PK in the constructor.

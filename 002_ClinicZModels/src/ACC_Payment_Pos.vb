@@ -6,7 +6,7 @@ Imports ERP.Public.EMVC
 Public Class ACC_Payment_Pos
     Inherits MVC_Classes
     Sub New()
-        Z_Type = Table_Type.Proc_Table
+        Z_Type = Table_Type.ACC_Payment_Pos
         Z_Caption = "رسید پرداخت POS"
         Z_Name_Table = "ACC_Payment_Pos"
         Z_Name_PK = "Code_Payment_Pos"
@@ -17,7 +17,7 @@ Public Class ACC_Payment_Pos
         ' Of these two models, only this one sets IS_Identity.
         IS_Identity = True
 
-        Z_Category = EMVC.Category.Accounting
+        Z_Category = Category.ACC
     End Sub
     Public Property Code_Payment_Pos As New V_Object("Code_Payment_Pos", "کد رسید پرداخت", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Main_Show)
     Public Property NEWID_Reserv As New V_Object("NEWID_Reserv", "NEWID_Reserv", V_Object.DataType.GUID, 0, False, V_Object.List_View_Type.Property_Show)

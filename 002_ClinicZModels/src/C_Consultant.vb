@@ -7,7 +7,7 @@ Public Class C_Consultant
     Inherits MVC_Classes
 
     Sub New()
-        Z_Type = Table_Type.Master_Table
+        Z_Type = Table_Type.C_Consultant
         Z_Caption = "مشاورین"
         ' Table and key names are used as given, so they must match the database column names
         ' declared below.
@@ -18,7 +18,7 @@ Public Class C_Consultant
         ' caption NULL.
         Z_Name_Caption = "FirstName + ' ' + LastName"
         Z_Name_Form = "Form_C_Consultant"
-        Z_Category = EMVC.Category.Master_Additional
+        Z_Category = Category.Clinic
     End Sub
 
     Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Main_Show)

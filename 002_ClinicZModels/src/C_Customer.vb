@@ -12,11 +12,11 @@ Public Class C_Customer : Inherits MVC_Classes
     Public Property Classe As New V_Object("Classe", "کلاسه پرونده", V_Object.DataType.Varchar, 10, False, V_Object.List_View_Type.Show)
     Public Property BrithYear As New V_Object("BrithYear", "سال تولد", V_Object.DataType.Char, 1, True, V_Object.List_View_Type.Hide)
     Public Property Description As New V_Object("Description", "توضیحات", V_Object.DataType.Varchar, 500, False, V_Object.List_View_Type.Hide)
-    Public Property Code_SL_Marital As New V_Object("Code_SL_Marital", "وضعیت تاهل", False, Noe_Child.Sub_List_Marital, V_Object.List_View_Type.Hide)
-    Public Property Code_SL_Degree As New V_Object("Code_SL_Degree", "مدرک تحصیلی", False, Noe_Child.Sub_List_Degree, V_Object.List_View_Type.Hide)
-    Public Property Code_SL_Jop As New V_Object("Code_SL_Jop", "شغل", False, Noe_Child.Sub_List_Jop, V_Object.List_View_Type.Hide)
+    Public Property Code_SL_Marital As New V_Object("Code_SL_Marital", "وضعیت تاهل", False, Noe_Child.SL_Marital, V_Object.List_View_Type.Hide)
+    Public Property Code_SL_Degree As New V_Object("Code_SL_Degree", "مدرک تحصیلی", False, Noe_Child.SL_Degree, V_Object.List_View_Type.Hide)
+    Public Property Code_SL_Jop As New V_Object("Code_SL_Jop", "شغل", False, Noe_Child.SL_Jop, V_Object.List_View_Type.Hide)
     Public Property Mobile2 As New V_Object("Mobile2", "همراه دوم", V_Object.DataType.Mobile_Number, 11, False, V_Object.List_View_Type.Hide)
-    Public Property Code_SL_Type As New V_Object("Code_SL_Type", "درخواست اولیه", True, Noe_Child.Sub_List_Type_Customer, V_Object.List_View_Type.Show)
+    Public Property Code_SL_Type As New V_Object("Code_SL_Type", "درخواست اولیه", True, Noe_Child.SL_Type, V_Object.List_View_Type.Show)
     Public Property IS_Colleague As New V_Object("IS_Colleague", "همکار", V_Object.DataType.Bit, 1, True, V_Object.List_View_Type.Show)
     ''' <summary>
     ''' Counts C_Session rows for this client. The subquery refers to the outer table as C_Customer,
@@ -50,12 +50,12 @@ Public Class C_Customer : Inherits MVC_Classes
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bit, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Time, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Noe_Child.Sub_List_User, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.Hide)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Noe_Child.Sub_List_Branch, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
 
     Sub New()
-        Z_Type = Table_Type.Customers
+        Z_Type = Table_Type.C_Customer
         Z_Caption = "مراجعین"
 
         Z_Name_Table = "C_Customer"

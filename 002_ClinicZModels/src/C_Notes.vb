@@ -16,8 +16,8 @@ Public Class C_Notes : Inherits MVC_Classes
     ''' Code_User_Notes and Code_User both draw from the user sub-list. Code_User_Notes is the
     ''' colleague field and Code_User is the record's user field.
     ''' </summary>
-    Public Property Code_User_Notes As New V_Object("Code_User_Notes", "کد همکار", False, Noe_Child.Sub_List_User, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
-    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", False, Noe_Child.Sub_List_Consultant, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
+    Public Property Code_User_Notes As New V_Object("Code_User_Notes", "کد همکار", False, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
+    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", False, Table_Type.C_Consultant, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
     Public Property Description As New V_Object("Description", "متن یادداشت", V_Object.DataType.Varchar, 200, True, V_Object.List_View_Type.Show)
 
     ''' <summary>
@@ -30,11 +30,11 @@ Public Class C_Notes : Inherits MVC_Classes
 
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Time, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Noe_Child.Sub_List_User, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Combo_Box)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.Hide)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Noe_Child.Sub_List_Branch, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Hide, True, V_Object.DataType.Combo_Box)
     Sub New()
-        Z_Type = Table_Type.Notes
+        Z_Type = Table_Type.C_Notes
         Z_Caption = "یادداشت"
 
         Z_Name_Table = "C_Notes"

@@ -1,13 +1,13 @@
 Public Class C_Reservation
     Inherits MVC_Classes
     Public Sub New()
-        Z_Type = Table_Type.RPT
+        Z_Type = Table_Type.C_Reservation
         Z_Caption = "نوبت دهی مشاوره"
         Z_Name_Table = "C_Reservation"    ''' Entity Table Name
         Z_Name_PK = "Code_Reservation"    ''' Entity Table PrimaryKey Name
         Z_Name_Caption = "Name_Reservation"
         Z_Name_Form = "Form_C_Reservation"
-        Z_Category = Category.Medical
+        Z_Category = Category.Clinic
     End Sub
 
     Public Property Code_Reservation As New V_Object("Code_Reservation", "کد نوبت", V_Object.DataType.D_Numeric, 0, True, V_Object.List_View_Type.Primary_Key)
@@ -24,7 +24,7 @@ Public Class C_Reservation
     ''' </summary>
     Public Property Name_Customer As New V_Object($"(Select {New C_Customer().FirstName.DB_Name} + ' ' + {New C_Customer().LastName.DB_Name} From {New C_Customer().Z_Name_Table} F2 Where {Table_TMP}.{Code_Customer.DB_Name}= F2.{Code_Customer.DB_Name})", "مراجع", V_Object.DataType.D_NVarchar, 50, True, V_Object.List_View_Type.Search)
     Public Property Mobile As New V_Object($"(Select {New C_Customer().Mobile.DB_Name} From {New C_Customer().Z_Name_Table} F2 Where {Table_TMP}.{Code_Customer.DB_Name}= F2.{Code_Customer.DB_Name})", "تلفن همراه", V_Object.DataType.D_Mobile, 50, True, V_Object.List_View_Type.Search)
-    Public Property Code_SL_Type As New V_Object("Code_SL_Type", "نوع درخواست", True, Noe_Child.SmartList_Child, V_Object.List_View_Type.record)
+    Public Property Code_SL_Type As New V_Object("Code_SL_Type", "نوع درخواست", True, Noe_Child.SL_Type, V_Object.List_View_Type.record)
     Public Property Start_Time As New V_Object("Start_Time", "ساعت شروع", V_Object.DataType.D_Time, 0, True, V_Object.List_View_Type.record)
     ''' <summary>
     ''' Style 108 gives hh:mi:ss, and VARCHAR(5) keeps only HH:MM, so 14:30:45 shows as 14:30.

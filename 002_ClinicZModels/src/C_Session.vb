@@ -24,9 +24,9 @@ Public Class C_Session
     ''' Code_Customer.
     ''' </summary>
     Public Property Name_Customer As New EMVC.V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New C_Customer().LastName.DB_Name, New C_Customer().Z_Name_Table, Table_TMP, Code_Customer.DB_Name), "مراجع", EMVC.V_Object.DataType._String, 50, True, EMVC.V_Object.List_View_Type.Joint)
-    Public Property Code_SL_Type As New EMVC.V_Object("Code_SL_Type", "درخواست", True, Noe_Child._SL_Types, EMVC.V_Object.List_View_Type.Summary)
-    Public Property Code_SL_Intervention As New EMVC.V_Object("Code_SL_Intervention", "مداخله", True, Noe_Child._SL_Intervention, EMVC.V_Object.List_View_Type.Detail)
-    Public Property Code_SL_Refer As New EMVC.V_Object("Code_SL_Refer", "ارجاع", True, Noe_Child._SL_Refer, EMVC.V_Object.List_View_Type.Detail)
+    Public Property Code_SL_Type As New EMVC.V_Object("Code_SL_Type", "درخواست", True, Noe_Child.SL_Type, EMVC.V_Object.List_View_Type.Summary)
+    Public Property Code_SL_Intervention As New EMVC.V_Object("Code_SL_Intervention", "مداخله", True, Noe_Child.SL_Intervention, EMVC.V_Object.List_View_Type.Detail)
+    Public Property Code_SL_Refer As New EMVC.V_Object("Code_SL_Refer", "ارجاع", True, Noe_Child.SL_Refer, EMVC.V_Object.List_View_Type.Detail)
     Public Property Start_Time As New EMVC.V_Object("Start_Time", "ساعت شروع", EMVC.V_Object.DataType._Date_Time, 0, True, EMVC.V_Object.List_View_Type.Detail)
     Public Property ElapsedTime As New EMVC.V_Object("ElapsedTime", "زمان جلسه", EMVC.V_Object.DataType._Decimal, 3, True, EMVC.V_Object.List_View_Type.Detail)
     Public Property ExtraPrice As New EMVC.V_Object("ExtraPrice", "کسر و اضافات", EMVC.V_Object.DataType._Money, 0, True, EMVC.V_Object.List_View_Type.Summary)

@@ -28,6 +28,6 @@ Public Class C_Session_Items
         Code_SL_Disorders = New V_Object("Code_SL_Disorders", "اختلال", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_View, _Noe_Child:=EMVC.Noe_Child.Drop_Down_166)  
 
         Me.IS_UserList = False
-		Z_Category = Category.Modul_Clinic
+		Z_Category = Category.Clinic
     End Sub
 End Class

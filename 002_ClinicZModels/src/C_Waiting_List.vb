@@ -9,7 +9,7 @@ Public Class C_Waiting_List : Inherits MVC_Classes
         Z_Name_Caption = "Name_Waiting_List"
         Z_Name_Form = "Form_C_Waiting_List"
         IS_Identity = True
-        Z_Category = Category.Offices
+        Z_Category = Category.Clinic
     End Sub
 
     Property Code_Waiting_List As New V_Object("Code_Waiting_List", "کد انتظار", V_Object.DataType.V_Decimal, 0, True, V_Object.List_View_Type.Normal)
@@ -24,7 +24,7 @@ Public Class C_Waiting_List : Inherits MVC_Classes
     ''' </summary>
     Property Name_Consultant As New V_Object($"(Select {New C_Consultant().LastName.DB_Name} From {New C_Consultant().Z_Name_Table} F2 Where {Table_TMP}.{Code_Consultant.DB_Name}= F2.{Code_Consultant.DB_Name})", "مشاور", V_Object.DataType.V_String, 50, True, V_Object.List_View_Type.Speciall_1)
 
-    Property Code_SL_Type As New V_Object("Code_SL_Type", "نوع درخواست", True, Noe_Child.C_SL_Waiting_List, V_Object.List_View_Type.Normal)
+    Property Code_SL_Type As New V_Object("Code_SL_Type", "نوع درخواست", True, Noe_Child.SL_Type, V_Object.List_View_Type.Normal)
     Property FirstName As New V_Object("FirstName", "نام", V_Object.DataType.V_String, 50, True, V_Object.List_View_Type.Normal)
     ''' <summary>
     ''' This is this table's own column. The subquery above takes its LastName name from a

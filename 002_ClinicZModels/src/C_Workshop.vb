@@ -9,7 +9,7 @@ Public Class C_Workshop : Inherits MVC_Classes
         Z_Name_Caption = "Name_Workshop"
         ' C_Workshop_Items names this same form.
         Z_Name_Form = "Form_C_Workshop"
-        Z_Category = Category.Offices
+        Z_Category = Category.Clinic
     End Sub
 
     ''' <summary>
@@ -27,7 +27,7 @@ Public Class C_Workshop : Inherits MVC_Classes
     ''' same column name. At most one consultant may match, and no match gives NULL.
     ''' </summary>
     Property Name_Consultant As New V_Object($"(Select {New C_Consultant().LastName.DB_Name} From {New C_Consultant().Z_Name_Table} F2 Where {Table_TMP}.{Code_Consultant.DB_Name}= F2.{Code_Consultant.DB_Name})", "مدرس", V_Object.DataType.V_String, 50, True, V_Object.List_View_Type.Speciall_1)
-    Property Code_SL_Workshop As New V_Object("Code_SL_Workshop", "نوع کلاس", True, Noe_Child.C_SL_Workshop, V_Object.List_View_Type.Normal)
+    Property Code_SL_Workshop As New V_Object("Code_SL_Workshop", "نوع کلاس", True, Noe_Child.SL_Workshop, V_Object.List_View_Type.Normal)
     Property Start_Time As New V_Object("Start_Time", "ساعت شروع", V_Object.DataType.V_Time, 0, True, V_Object.List_View_Type.Primary_Key)
     Property ElapsedTime As New V_Object("ElapsedTime", "تعداد جلسات", V_Object.DataType.V_TinyINT, 1, True, V_Object.List_View_Type.Normal)
     Property PriceWorkshop As New V_Object("PriceWorkshop", "مبلغ شهریه", V_Object.DataType.V_Money, 0, True, V_Object.List_View_Type.Normal)

@@ -9,7 +9,7 @@ Public Class C_Workshop_Items : Inherits MVC_Classes
         Z_Name_PK = "ID_Workshop"
         Z_Name_Caption = "کلاس Ltrim(" & "Code_Workshop" & ") "
         Z_Name_Form = "Form_C_Workshop"
-        Z_Category = Category.Offices
+        Z_Category = Category.Clinic
         IS_Identity = True
         IS_UserList = False
         Z_Name_TMP = "C_Workshop_Items_TMP"

@@ -43,6 +43,6 @@ Public Class SMS_Send_OK
 
         Me.IS_Identity = True
         Me.IS_Editable = True
-        Z_Category = Category.Modul_Panel_Settings
+        Z_Category = Category.Setting
     End Sub
 End Class

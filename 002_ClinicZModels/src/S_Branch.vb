@@ -18,7 +18,7 @@ Public Class S_Branch
 
 
     Public Sub New()
-        Z_Type = EMVC.Table_Type.Tr_Items
+        Z_Type = Table_Type.S_Branch
         Z_Caption = "کلینیک"
         Z_Name_Table = "S_Branch"
         Z_Name_PK = "Code_Branch"
@@ -36,7 +36,7 @@ Public Class S_Branch
         Save_Setting = New V_Object("Save_Setting", "Save_Setting", EMVC.V_Object.DataType.String, 50, _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_Show)
 
 
-        Z_Category = Category.Modul_Panel_Settings
+        Z_Category = Category.Setting
         ' Identity is flagged here, but unlike SMS_Send_OK no editable flag is set.
         Me.IS_Identity = True
     End Sub

@@ -5,14 +5,14 @@ Public Class S_User_Setting
     Inherits MVC_Classes
 
 Public Sub New()
-    Z_Type = Table_Type.Z_S_User_definition_Table
+    Z_Type = Table_Type.S_User_Setting
     Z_Caption = "کاربران"
     Z_Name_Table = "S_User_Setting"
     Z_Name_PK = "Code_User"
     Z_Name_Caption = "Name_User + ' ' + Fame_User"
     Z_Name_Form = "Form_S_User_Setting"
     IS_Identity = False
-    Z_Category = Category.Z_Tanzimat
+    Z_Category = Category.Setting
     IS_SMS = True
     IS_EMail = True
     IS_Print = False

@@ -5,13 +5,13 @@ Public Class S_Version
     Inherits MVC_Classes
 
     Public Sub New()
-        Z_Type = Table_Type.Z_S_Version
+        Z_Type = Table_Type.S_Version
         Z_Caption = "نسخه نرم افزار"
         Z_Name_Table = "S_Version"
         Z_Name_PK = "Code_Version"
         Z_Name_Caption = "Name_Version"
         Z_Name_Form = "Form_S_Version"
-        Z_Category = Category.Z_Tanzimat
+        Z_Category = Category.Setting
 
         IS_UserList = False
         IS_Identity = True

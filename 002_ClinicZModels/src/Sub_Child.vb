@@ -18,7 +18,7 @@ Public Class Sub_Child
 
 
     Public Sub New()
-        Z_Type = EMVC.Table_Type.Tr_Items
+        Z_Type = Table_Type.Sub_Child
         Z_Caption = "اطلاعات"
         Z_Name_Table = "SUB_Child"
         Z_Name_PK = "ID_SC"
@@ -33,7 +33,7 @@ Public Class Sub_Child
         ' xID is hidden in every view.
         xID = New V_Object("xID", "xID", EMVC.V_Object.DataType.String, 50, _lst_View_Type:=EMVC.V_Object.List_View_Type.All_Hide)
 
-        Z_Category = Category.Modul_Panel_Settings
+        Z_Category = Category.Setting
 
         Me.IS_UserList = False
     End Sub

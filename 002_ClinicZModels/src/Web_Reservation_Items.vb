@@ -11,7 +11,7 @@ Public Class Web_Reservation_Items
         Z_Name_PK = "ID_Reservation_Items"
         Z_Name_Caption = "FirstName + ' ' + LastName"
         Z_Name_Form = "ReservationForm"
-        Z_Category = Category.Z_Web_Reservation_Items
+        Z_Category = Category.Clinic
 
         IS_UserList = False
         IS_Identity = True
@@ -20,7 +20,7 @@ Public Class Web_Reservation_Items
     Public Property Code_Reservation() As New V_Object("Code_Reservation", "کد رزرو", True, 400, List_View_Type.Tanzimat_UserList, True)
     Public Property ID_Session As New V_Object("ID_Session", "کد", DataType.Z_Int, , True)
     Public Property DayWeek As New V_Object("DayWeek", "روز هفته", DataType.Z_TinyInt, , True)
-    Public Property Code_SL_WorkHour() As New V_Object("Code_SL_WorkHour", "ساعت کاری", True, Noe_Child.Code_SL_WorkHour)
+    Public Property Code_SL_WorkHour() As New V_Object("Code_SL_WorkHour", "ساعت کاری", True, Noe_Child.SL_WorkHour)
     Public Property Time_Reserve As New V_Object("Time_Reserve", "زمان رزرو", DataType.Z_DateTime, , True)
     Public Property SessionPrice As New V_Object("SessionPrice", "مبلغ جلسه", DataType.Z_Money, , True)
 End Class

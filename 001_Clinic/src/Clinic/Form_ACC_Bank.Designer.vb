@@ -178,7 +178,7 @@ Partial Class Form_ACC_Bank
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(333, 36)
         Me.Code_Branch.TabIndex = 8
-        Me.Code_Branch.Table_Type = Global.Clinic.Z_Models.MVC_Classes.Table_Type.Def_Branch
+        Me.Code_Branch.Table_Type = Global.Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 227
         Me.Code_Branch.Validate_Visible = False
         Me.Code_Branch.Value = 0

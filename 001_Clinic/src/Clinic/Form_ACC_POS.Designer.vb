@@ -110,7 +110,7 @@ Partial Class Form_ACC_POS
         Me.Code_Bank.Name = "Code_Bank"
         Me.Code_Bank.Size = New System.Drawing.Size(807, 36)
         Me.Code_Bank.TabIndex = 2
-        Me.Code_Bank.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.ZZ_Code_Bank
+        Me.Code_Bank.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.ACC_Bank
         Me.Code_Bank.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.AutoSize
         Me.Code_Bank.Text_Size = 653
         Me.Code_Bank.Value = 0.0R
@@ -181,7 +181,7 @@ Partial Class Form_ACC_POS
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(333, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.ZZ_Code_Branch
+        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 227
         Me.Code_Branch.Validate_Visible = False
         Me.Code_Branch.Value = 0.0R

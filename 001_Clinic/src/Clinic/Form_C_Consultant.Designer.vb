@@ -353,7 +353,7 @@ Partial Class Form_C_Consultant
         '
         Me.List_SL_Type.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.List_SL_Type.Caption = "پذیرش:"
-        Me.List_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_AcceptType
+        Me.List_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Type
         Me.List_SL_Type.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.List_SL_Type.Label_Size = 105
         Me.List_SL_Type.Location = New System.Drawing.Point(419, 161)
@@ -440,7 +440,7 @@ Partial Class Form_C_Consultant
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(350, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.Branch_List
+        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 244
         Me.Code_Branch.Value = 0R
         '

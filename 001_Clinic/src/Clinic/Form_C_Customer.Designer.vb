@@ -141,7 +141,7 @@ Partial Class Form_C_Customer
         '
         Me.Code_SL_Jop.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Jop.Caption = "شغل:"
-        Me.Code_SL_Jop.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.C_CUSTOMER_Jop
+        Me.Code_SL_Jop.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Jop
         Me.Code_SL_Jop.Code = 0.0R
         Me.Code_SL_Jop.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Jop.Label_Size = 120
@@ -157,7 +157,7 @@ Partial Class Form_C_Customer
         '
         Me.Code_SL_Type.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Type.Caption = "درخواست اولیه:"
-        Me.Code_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.C_CUSTOMER_Type
+        Me.Code_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Type
         Me.Code_SL_Type.Code = 0.0R
         Me.Code_SL_Type.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Type.IS_Validate = True
@@ -174,7 +174,7 @@ Partial Class Form_C_Customer
         '
         Me.Code_SL_Degree.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Degree.Caption = "مدرک تحصیلی:"
-        Me.Code_SL_Degree.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.C_CUSTOMER_Degree
+        Me.Code_SL_Degree.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Degree
         Me.Code_SL_Degree.Code = 0.0R
         Me.Code_SL_Degree.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Degree.Label_Size = 120
@@ -190,7 +190,7 @@ Partial Class Form_C_Customer
         '
         Me.Code_SL_Marital.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Marital.Caption = "وضعیت تاهل:"
-        Me.Code_SL_Marital.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.C_CUSTOMER_Marital
+        Me.Code_SL_Marital.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Marital
         Me.Code_SL_Marital.Code = 0.0R
         Me.Code_SL_Marital.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Marital.Label_Size = 120
@@ -387,7 +387,7 @@ Partial Class Form_C_Customer
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(350, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.C_Branch
+        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 244
         Me.Code_Branch.Value = 0.0R
         '

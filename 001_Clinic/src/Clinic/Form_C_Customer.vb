@@ -87,7 +87,7 @@ Public Class Form_C_Customer
         If Not LastName.Check_Validate(Nothing) Then Exit Sub
         If Not Code_Branch.Check_Validate(Nothing) Then Exit Sub
         If Not Code_SL_Type.Check_Validate(Nothing) Then Exit Sub
-        If BrithYear.Val_Value > 1400 Or BrithYear.Val_Value < 1400 Then PM_EmptyError(BrithYear, BrithYear.Caption, "سال تولد اشتباه وارد شده است", 2500, ToolTipIcon.Warning)
+        If BrithYear.Val_Value > 1400 Or BrithYear.Val_Value < 1300 Then PM_EmptyError(BrithYear, BrithYear.Caption, "سال تولد اشتباه وارد شده است", 2500, ToolTipIcon.Warning)
         ' Only other files count as duplicates: the current record is excluded by its code, and
         ' stored mobiles of five characters or fewer are ignored. For a new record Code_Data is 0,
         ' so every file is compared.

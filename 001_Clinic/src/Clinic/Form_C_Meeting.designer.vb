@@ -111,7 +111,7 @@ Partial Class Form_C_Meeting
         '
         Me.Code_SL_Meeting.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Meeting.Caption = "نوع قرار:"
-        Me.Code_SL_Meeting.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.Sub_Child_Meeting
+        Me.Code_SL_Meeting.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Meeting
         Me.Code_SL_Meeting.Code = 0.0R
         Me.Code_SL_Meeting.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Meeting.IS_Validate = True
@@ -169,7 +169,7 @@ Partial Class Form_C_Meeting
         Me.Code_User_Notes.Name = "Code_User_Notes"
         Me.Code_User_Notes.Size = New System.Drawing.Size(400, 36)
         Me.Code_User_Notes.TabIndex = 5
-        Me.Code_User_Notes.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.C_User
+        Me.Code_User_Notes.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_User_Setting
         Me.Code_User_Notes.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.Small_Size
         Me.Code_User_Notes.Text_Size = 246
         Me.Code_User_Notes.Validate_Visible = False
@@ -201,7 +201,7 @@ Partial Class Form_C_Meeting
         Me.Code_Consultant.Name = "Code_Consultant"
         Me.Code_Consultant.Size = New System.Drawing.Size(400, 36)
         Me.Code_Consultant.TabIndex = 4
-        Me.Code_Consultant.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.Person_Physician
+        Me.Code_Consultant.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.C_Consultant
         Me.Code_Consultant.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.Small_Size
         Me.Code_Consultant.Text_Size = 246
         Me.Code_Consultant.Validate_Visible = False
@@ -256,7 +256,7 @@ Partial Class Form_C_Meeting
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(333, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.C_Branch
+        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 227
         Me.Code_Branch.Validate_Visible = False
         Me.Code_Branch.Value = 0.0R

@@ -127,7 +127,7 @@ Partial Class Form_C_Notes
         Me.Code_User_Notes.Name = "Code_User_Notes"
         Me.Code_User_Notes.Size = New System.Drawing.Size(400, 36)
         Me.Code_User_Notes.TabIndex = 1
-        Me.Code_User_Notes.Table_Type = Z_Models.MVC_Classes.Table_Type.User
+        Me.Code_User_Notes.Table_Type = Z_Models.MVC_Classes.Table_Type.S_User_Setting
         Me.Code_User_Notes.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.Big
         Me.Code_User_Notes.Text_Size = 299
         Me.Code_User_Notes.Validate_Visible = False
@@ -160,7 +160,7 @@ Partial Class Form_C_Notes
         Me.Code_Consultant.Name = "Code_Consultant"
         Me.Code_Consultant.Size = New System.Drawing.Size(400, 36)
         Me.Code_Consultant.TabIndex = 0
-        Me.Code_Consultant.Table_Type = Z_Models.MVC_Classes.Table_Type.Consultant
+        Me.Code_Consultant.Table_Type = Z_Models.MVC_Classes.Table_Type.C_Consultant
         Me.Code_Consultant.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.Big
         Me.Code_Consultant.Text_Size = 299
         Me.Code_Consultant.Validate_Visible = False
@@ -195,7 +195,7 @@ Partial Class Form_C_Notes
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(333, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Z_Models.MVC_Classes.Table_Type.Clinic
+        Me.Code_Branch.Table_Type = Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 227
         Me.Code_Branch.Validate_Visible = False
         Me.Code_Branch.Value = 0.0R

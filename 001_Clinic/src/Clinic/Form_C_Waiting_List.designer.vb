@@ -112,7 +112,7 @@ Partial Class Form_C_Waiting_List
         Me.Code_Consultant.Name = "Code_Consultant"
         Me.Code_Consultant.Size = New System.Drawing.Size(400, 36)
         Me.Code_Consultant.TabIndex = 0
-        Me.Code_Consultant.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.A_SH
+        Me.Code_Consultant.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.C_Consultant
         Me.Code_Consultant.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.Large
         Me.Code_Consultant.Text_Size = 246
         Me.Code_Consultant.Value = 0.0R
@@ -121,7 +121,7 @@ Partial Class Form_C_Waiting_List
         '
         Me.Code_SL_Type.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Code_SL_Type.Caption = "درخواست اولیه:"
-        Me.Code_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.A_SubChild_100
+        Me.Code_SL_Type.Child_Type = Clinic.Z_Models.MVC_Classes.Noe_Child.SL_Type
         Me.Code_SL_Type.Code = 0.0R
         Me.Code_SL_Type.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Code_SL_Type.IS_Validate = True
@@ -163,7 +163,7 @@ Partial Class Form_C_Waiting_List
         Me.Code_Branch.Name = "Code_Branch"
         Me.Code_Branch.Size = New System.Drawing.Size(350, 36)
         Me.Code_Branch.TabIndex = 7
-        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.A_Branchs
+        Me.Code_Branch.Table_Type = Clinic.Z_Models.MVC_Classes.Table_Type.S_Branch
         Me.Code_Branch.Text_Size = 244
         Me.Code_Branch.Validate_Visible = False
         Me.Code_Branch.Value = 0.0R

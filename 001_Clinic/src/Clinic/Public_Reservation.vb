@@ -44,8 +44,8 @@ Module Public_Reservation
                 ' Reservations have no stored end, so every entry spans a fixed 45 minutes. A
                 ' 10:00 start ends at 10:45.
                 _Appointment.End = DateAdd(DateInterval.Minute, 45, _Appointment.Start)
-                _Appointment.Subject = Dt.Rows(j).Item(_Reservation.Name_Customer.Caption)
-                _Appointment.Description = Dt.Rows(j).Item(_Reservation.Description.Caption)
+                _Appointment.Subject = Dt.Rows(j).Item(_Reservation.Name_Customer.Caption) & ""
+                _Appointment.Description = Dt.Rows(j).Item(_Reservation.Description.Caption) & ""
                 _Appointment.Location = ""
                 _Appointment.ResourceId = Dt.Rows(j).Item(_Reservation.Code_Consultant.Caption)
                 _Appointment.LabelKey = 2
@@ -91,9 +91,9 @@ Module Public_Reservation
                 _Appointment.ID = "1" & Dt.Rows(j).Item(_Meeting.Code_Meeting.Caption)
                 _Appointment.Start = Dt.Rows(j).Item(_Meeting.Start_Time.Caption)
                 _Appointment.End = Dt.Rows(j).Item(_Meeting.End_Time.Caption)
-                _Appointment.Subject = Dt.Rows(j).Item(_Meeting.Name_Consultant.Caption)
+                _Appointment.Subject = Dt.Rows(j).Item(_Meeting.Name_Consultant.Caption) & ""
                 _Appointment.Description = Dt.Rows(j).Item(_Meeting.Description.Caption)
-                _Appointment.Location = Dt.Rows(j).Item(_Meeting.Location_ADD.Caption)
+                _Appointment.Location = Dt.Rows(j).Item(_Meeting.Location_ADD.Caption) & ""
                 _Appointment.ResourceId = Dt.Rows(j).Item(_Meeting.Code_User_Meeting.Caption)
                 _Appointment.LabelKey = 3
                 _Appointment.StatusKey = 3
@@ -175,7 +175,7 @@ Module Public_Reservation
     End Sub
     Private Sub Scheduler_Notes_Edit(ByVal Sender As Object, ByVal _Appointment As frm_Scheduler.Z_Appointment, ByRef IS_Save As Boolean)
         Dim xTT_Resources As Object = Nothing, xTT_Appointments As Object = Nothing
-        Dim _Form As New Form_C_Notes(Nothing, _Appointment.ID, True, _Appointment.ResourceId, _Appointment.Start)
+        Dim _Form As New Form_C_Notes(Nothing, If(Left(LTrim(_Appointment.ID), 1) = "2", Val(Mid(LTrim(_Appointment.ID), 2, 999)), 0), True, _Appointment.ResourceId, _Appointment.Start)
         If _Form.ShowDialog() = DialogResult.Yes Then
             Load_Scheduler_User(True, xTT_Resources, xTT_Appointments)
             Sender._Resources = xTT_Resources

@@ -8,7 +8,7 @@ Partial Module Public_Sync
     ''' </summary>
     Private SEND_SYNC_ALL As Boolean = False
     Private Sub Check_URL()
-        SyncData.Url = "https://sync.example/SyncData.asmx"
+        SyncData.Url = My.Settings.Clinic_WS_SyncData_SyncData
     End Sub
 
     Public Sub Sync_Send_ALL()

@@ -43,6 +43,73 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("WhiteSmoke")>  _
+        Public Property Form_BackColor() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("Form_BackColor"),Global.System.Drawing.Color)
+            End Get
+            Set
+                Me("Form_BackColor") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Gainsboro")>  _
+        Public ReadOnly Property Cmd_BackColor() As Global.System.Drawing.Color
+            Get
+                Return CType(Me("Cmd_BackColor"),Global.System.Drawing.Color)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/SyncData.asmx")>  _
+        Public ReadOnly Property Clinic_WS_SyncData_SyncData() As String
+            Get
+                Return CType(Me("Clinic_WS_SyncData_SyncData"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1,55432")>  _
+        Public ReadOnly Property db_ServerName() As String
+            Get
+                Return CType(Me("db_ServerName"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("clinic")>  _
+        Public ReadOnly Property db_Name() As String
+            Get
+                Return CType(Me("db_Name"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("clinic")>  _
+        Public ReadOnly Property db_UserName() As String
+            Get
+                Return CType(Me("db_UserName"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("clinic")>  _
+        Public ReadOnly Property db_Password() As String
+            Get
+                Return CType(Me("db_Password"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
