@@ -84,6 +84,7 @@ Public Class Sync_Server
                 Store(Op, Req, "Data_Send")
                 Return Reply(Op, True, "ID_Sanad", CLng(Req.Element(Tns + "ID_Sanad")))
             Case "Recive_ForPay"
+                Store(Op, Req, "Data_Send")
                 Dim Open As DataTable
                 SyncLock Payments
                     Open = Payments.Clone()

@@ -55,9 +55,7 @@ Public Class SyncTests
     Public Sub Recive_ForPay_Applies_Only_A_Recorded_Payment()
         Dim Code As Long = Data_Max(New C_Reservation)
         Assert.True(Run("INSERT INTO C_Reservation (Code_Reservation, TotalPrice, PaymentRND, Status) VALUES (@P0, 500, 777, true)", Code), Last_Error)
-        Dim Main = Global.My.MyProject.Forms.MdiMainForm
-        Main.TS_Sync.Text = ""
-        Run_And_Wait(AddressOf Public_Sync.Recive_ForPay, Function() Main.TS_Sync.Text <> "")
+        Run_And_Wait(AddressOf Public_Sync.Recive_ForPay, Function() Server.Received.ContainsKey("Recive_ForPay.Data_Send"))
         Dim Res As New C_Reservation
         Assert.True(Data_Get(Res, Code))
         Assert.Equal(0D, CDec(Res.PaymentOnline.Value))
