@@ -107,7 +107,7 @@ Module Public_Data
                 Dim xValue As Object = v.Value
                 If Is_Key(xCls, v) AndAlso (Code_Data <> 0 OrElse xCls.IS_Identity OrElse xValue Is Nothing OrElse IsDBNull(xValue)) Then Continue For
                 If Code_Data = 0 AndAlso (xValue Is Nothing OrElse IsDBNull(xValue)) Then Continue For
-                xPA.Add("@p" & xCols.Count, SqlDbType.Variant, xValue)
+                xPA.Add("@p" & xCols.Count, v.SqlType, xValue)
                 xCols.Add(v.DB_Name)
                 xVals.Add("@p" & xVals.Count)
             Next
