@@ -46,6 +46,10 @@ Public Class Form_List
 
     Friend Sub Fill_List() Handles Me.Load
         SMA_Classes(MSH, xCls_Object, Z_SQL_Option, Nothing, IS_Multi_Select, Find_Index)
+        ' Columns that the model keeps out of lists (passwords among them) are not shown.
+        For Each v In xCls_Object.V_Objects()
+            If v.List_View = ERP.Public.EMVC.V_Object.List_View_Type.Hide AndAlso MSH.Grid.Columns.Contains(v.Caption) Then MSH.Grid.Columns(v.Caption).Visible = False
+        Next
     End Sub
 
     Private Sub MSH_Z_Find(Sender As ERP.Tools.UC_Grid) Handles MSH.Z_Find
