@@ -21,6 +21,9 @@ if [ "$1" = "--reset" ]; then
   if [ -f "$P/data/postmaster.pid" ]; then
     run_pg "$BIN/pg_ctl -D $P/data -m immediate stop" >/dev/null 2>&1 || true
   fi
+  # A server of this script's that lost its pid file (or is still going down) frees the port too.
+  pkill -9 -f "postgres -D $P/data" || true
+  while pgrep -f "postgres -D $P/data" >/dev/null; do sleep 0.2; done
   rm -rf "$P"
 fi
 

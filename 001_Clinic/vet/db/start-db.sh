@@ -18,6 +18,9 @@ if [ "${1:-}" = --reset ]; then
     kill "$pid"
     while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
   fi
+  # A server of this script's that lost its pid file (or is still going down) frees the port too.
+  pkill -9 -f "mariadbd.*--port=$PORT" || true
+  while pgrep -f "mariadbd.*--port=$PORT" >/dev/null; do sleep 0.2; done
   rm -rf $D
 fi
 running && exit 0
