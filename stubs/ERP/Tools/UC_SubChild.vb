@@ -139,91 +139,17 @@ Namespace ERP.Tools
         End Sub
     End Class
 
-    ''' <summary>Several items of one SUB_Child list; Value is their codes joined with ",".</summary>
-    Public Class UC_SubChild_Multi
+    ''' <summary>
+    ''' The base of the multi-choice lists: Value is the chosen codes joined with ",", shown by
+    ''' their names; "..." picks them from the list that Get_List gives.
+    ''' </summary>
+    Public MustInherit Class UC_Multi_Pick
         Inherits UC_Object
 
         Private ReadOnly Pnl As New Panel
         Private ReadOnly Txt_Names As New TextBox With {.Dock = DockStyle.Fill, .ReadOnly = True}
         Private WithEvents Btn_Find As New System.Windows.Forms.Button With {.Dock = DockStyle.Left, .Width = 32, .Text = "..."}
         Private _Value As String = ""
-
-        ''' <summary>Every item of the list: codes and names.</summary>
-        Public Event Z_Get_Name_List(ByVal Sender As Object, ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String))
-        Public Event Z_Max_Code(ByVal Sender As Object, ByRef Code_Data As Double)
-        Public Event Z_Save_Data(ByVal Sender As Object, ByVal Code_Data As Double, ByVal Name_Data As String, ByRef IS_OK As Boolean)
-        Public Event Z_Delete_Data_By_Code(ByVal Sender As Object, ByVal Code_Data As Double, ByRef IS_OK As Boolean)
-        Public Event Z_SMA(ByVal Sender As Object, ByRef Code_Data As Double)
-
-        Public Property MVC_Classes As ERP.Public.EMVC
-        Public Property Child_Type_ID As Integer
-
-        Public Sub New()
-            Pnl.Controls.Add(Txt_Names)
-            Pnl.Controls.Add(Btn_Find)
-            Set_Input(Pnl)
-        End Sub
-
-        ''' <summary>The chosen codes, e.g. "1,3,5" ("" for none).</summary>
-        Public Property Value As String
-            Get
-                Return _Value
-            End Get
-            Set(ByVal value As String)
-                _Value = String.Join(",", Split_Codes(value))
-                Show_Names()
-                Mark_Error(False)
-            End Set
-        End Property
-
-        Protected Overrides Function Is_Empty() As Boolean
-            Return _Value = ""
-        End Function
-
-        Private Sub Get_List(ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String))
-            Data_Code = New List(Of Long)
-            Data_Name = New List(Of String)
-            RaiseEvent Z_Get_Name_List(Me, Data_Code, Data_Name)
-        End Sub
-
-        Private Sub Show_Names()
-            If _Value = "" Then
-                Txt_Names.Text = ""
-                Exit Sub
-            End If
-            Dim Data_Code As List(Of Long) = Nothing, Data_Name As List(Of String) = Nothing
-            Get_List(Data_Code, Data_Name)
-            Dim Names As New List(Of String)
-            For Each c As String In Split_Codes(_Value)
-                Dim i As Integer = Data_Code.IndexOf(CLng(Val(c)))
-                If i >= 0 Then Names.Add(Data_Name(i))
-            Next
-            Txt_Names.Text = String.Join(" | ", Names)
-        End Sub
-
-        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-            MyBase.OnLoad(e)
-            Show_Names()
-        End Sub
-
-        Private Sub Btn_Find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btn_Find.Click
-            Dim Data_Code As List(Of Long) = Nothing, Data_Name As List(Of String) = Nothing
-            Get_List(Data_Code, Data_Name)
-            Value = Pick_Multi(Data_Code, Data_Name, _Value)
-        End Sub
-    End Class
-
-    ''' <summary>Several records of MVC_Classes' table, listed through Z_Get_List_Data; Value is their codes joined with ",".</summary>
-    Public Class UC_List_Multi
-        Inherits UC_Object
-
-        Private ReadOnly Pnl As New Panel
-        Private ReadOnly Txt_Names As New TextBox With {.Dock = DockStyle.Fill, .ReadOnly = True}
-        Private WithEvents Btn_Find As New System.Windows.Forms.Button With {.Dock = DockStyle.Left, .Width = 32, .Text = "..."}
-        Private _Value As String = ""
-
-        ''' <summary>The records to choose from: codes and names (Col_2: the column of the names).</summary>
-        Public Event Z_Get_List_Data(ByVal Sender As UC_List_Multi, ByRef IS_OK As Boolean, ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String), ByVal Col_2 As Integer)
 
         Public Property MVC_Classes As ERP.Public.EMVC
 
@@ -249,13 +175,8 @@ Namespace ERP.Tools
             Return _Value = ""
         End Function
 
-        Private Function Get_List(ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String)) As Boolean
-            Dim IS_OK As Boolean
-            Data_Code = New List(Of Long)
-            Data_Name = New List(Of String)
-            RaiseEvent Z_Get_List_Data(Me, IS_OK, Data_Code, Data_Name, 1)
-            Return IS_OK
-        End Function
+        ''' <summary>The items to choose from: codes and names; False when there are none to be had.</summary>
+        Protected MustOverride Function Get_List(ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String)) As Boolean
 
         Private Sub Show_Names()
             Txt_Names.Text = ""
@@ -280,6 +201,43 @@ Namespace ERP.Tools
             If Not Get_List(Data_Code, Data_Name) Then Exit Sub
             Value = Pick_Multi(Data_Code, Data_Name, _Value)
         End Sub
+    End Class
+
+    ''' <summary>Several items of one SUB_Child list; Value is their codes joined with ",".</summary>
+    Public Class UC_SubChild_Multi
+        Inherits UC_Multi_Pick
+
+        ''' <summary>Every item of the list: codes and names.</summary>
+        Public Event Z_Get_Name_List(ByVal Sender As Object, ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String))
+        Public Event Z_Max_Code(ByVal Sender As Object, ByRef Code_Data As Double)
+        Public Event Z_Save_Data(ByVal Sender As Object, ByVal Code_Data As Double, ByVal Name_Data As String, ByRef IS_OK As Boolean)
+        Public Event Z_Delete_Data_By_Code(ByVal Sender As Object, ByVal Code_Data As Double, ByRef IS_OK As Boolean)
+        Public Event Z_SMA(ByVal Sender As Object, ByRef Code_Data As Double)
+
+        Public Property Child_Type_ID As Integer
+
+        Protected Overrides Function Get_List(ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String)) As Boolean
+            Data_Code = New List(Of Long)
+            Data_Name = New List(Of String)
+            RaiseEvent Z_Get_Name_List(Me, Data_Code, Data_Name)
+            Return True
+        End Function
+    End Class
+
+    ''' <summary>Several records of MVC_Classes' table, listed through Z_Get_List_Data; Value is their codes joined with ",".</summary>
+    Public Class UC_List_Multi
+        Inherits UC_Multi_Pick
+
+        ''' <summary>The records to choose from: codes and names (Col_2: the column of the names).</summary>
+        Public Event Z_Get_List_Data(ByVal Sender As UC_List_Multi, ByRef IS_OK As Boolean, ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String), ByVal Col_2 As Integer)
+
+        Protected Overrides Function Get_List(ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String)) As Boolean
+            Dim IS_OK As Boolean
+            Data_Code = New List(Of Long)
+            Data_Name = New List(Of String)
+            RaiseEvent Z_Get_List_Data(Me, IS_OK, Data_Code, Data_Name, 1)
+            Return IS_OK
+        End Function
     End Class
 
 End Namespace
