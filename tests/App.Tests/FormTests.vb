@@ -19,7 +19,7 @@ Public Class FormTests
         {"ACC_POS", {"Name_POS=Pos1;IP_POS=10.0.0.1;Code_Bank=1", "Name_POS=Pos2", "Code_Bank=0"}},
         {"C_Consultant", {"LastName=Rezaei;Mobile=09121111111", "LastName=Razavi", "Mobile="}},
         {"C_Customer", {"LastName=Karimi;Mobile=" & Mobile & ";Code_SL_Type=1;BrithYear=1370", "LastName=Kamali", "LastName="}},
-        {"C_Meeting", {"ShortDescription=Talk;Code_SL_Meeting=1", "Code_SL_Meeting=2", "ShortDescription="}},
+        {"C_Meeting", {"ShortDescription=Talk;Code_SL_Meeting=1;Location_ADD=Room 2", "Code_SL_Meeting=2;Location_ADD=Room 3", "ShortDescription="}},
         {"C_Notes", {"", "Description=Called", "Description="}},
         {"C_Waiting_List", {"Code_Consultant=" & C & ";LastName=Nazari", "LastName=Nemati", "Code_Consultant=0"}},
         {"S_Setting", {"SMS_User=u1;SMS_LineNumber=3000", "SMS_User=u2", "IS_SMS_Reserve=1;SMS_Reservation="}}}
@@ -160,6 +160,22 @@ Public Class FormTests
         Assert.Equal({"True", x, CStr(Code)}, {CStr(OK), Name, CStr(Found)}) : Assert.Contains(x, Names)
         UC_SubChild_Z_Delete_Data_By_Code(s, Code, OK) : Found = 0 : UC_Evet_Get_Data_Code_By_Name(s, x, Found)
         Assert.Equal(0.0, Found)
+    End Sub
+
+    ' The vouchers' total credit on the dashboard's Vouchers tab, opened as the main window's menu does.
+    Private Shared Function Dashboard_Bes() As Decimal
+        Load_Dashboard(Nothing)
+        Using f = Application.OpenForms.OfType(Of ERP.Tools.frm_D_Viewer).Last
+            Dim Page = CType(f.Controls(0), TabControl).TabPages.Cast(Of TabPage).Single(Function(x) x.Text = "Vouchers")
+            Return CType(CType(Page.Controls(0), DataGridView).DataSource, DataTable).Compute("SUM(Bes)", "")
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Dashboard_Vouchers_Follow_A_Deposit_Saved_Through_Its_Form()
+        Dim Before = Dashboard_Bes()
+        Drive(Sub() Open("ACC_DepositBank").ShowDialog(), Cases("ACC_DepositBank")(0))
+        Assert.Equal(Before + 5000D, Dashboard_Bes())
     End Sub
 
     <Fact>

@@ -67,7 +67,7 @@ Public Class ReservationTests
         E_SMS.Connect(1, "clinic", "", "3000", True)
         Dim Code = Add_Reservation(Day.AddDays(3).AddHours(14.5), 777)
         Assert.True(SMS_Send_Reservation(Code))
-        Dim Text = String.Join("|", "1000", "700", MeDate, "02:30", "Rahimi", "Ali Karimi", "777")
+        Dim Text = String.Join("|", "1000", "700", MeDate, "14:30", "Rahimi", "Ali Karimi", "777")
         Assert.Equal(1L, CLng(Q("SELECT COUNT(*) FROM SMS_Send_OK WHERE Mobile = @p0 AND Message = @p1 AND Code_User = @p2", "09120000000", Text, C)))
     End Sub
 

@@ -60,8 +60,12 @@ Public Class SyncTests
         Assert.True(Data_Get(Res, Code))
         Assert.Equal(0D, CDec(Res.PaymentOnline.Value))
 
+        ' A payment whose PaymentRND is not its reservation's changes no row and stays unapplied.
+        Assert.True(Run("INSERT INTO C_Reservation (Code_Reservation, TotalPrice, PaymentRND, Status) VALUES (@P0, 500, 778, true)", Code + 1), Last_Error)
+        Server.Record_Payment(Code + 1, 500, "1", "999")
         Server.Record_Payment(Code, 500, "123456", "777")
-        Run_And_Wait(AddressOf Public_Sync.Recive_ForPay, Function() Server.Payments.Select("Applied = True").Length = 1)
+        Run_And_Wait(AddressOf Public_Sync.Recive_ForPay, Function() Server.Payments.Select("Applied = True").Length > 0)
+        Assert.Equal(Code, Server.Payments.Select("Applied = True").Single()("ID_Sanad"))
         Assert.True(Data_Get(Res, Code))
         Assert.Equal(500D, CDec(Res.PaymentOnline.Value))
         Assert.Equal(123456L, CLng(Res.Code_Online.Value))

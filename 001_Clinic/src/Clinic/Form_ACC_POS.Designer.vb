@@ -138,8 +138,9 @@ Partial Class Form_ACC_POS
         '
         Me.Name_POS.BackColor = System.Drawing.Color.Empty
         Me.Name_POS.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Name_POS.Caption = "IP POS:"
+        Me.Name_POS.Caption = "نام POS:"
         Me.Name_POS.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
+        Me.Name_POS.IS_Validate = True
         Me.Name_POS.Label_Size = 120
         Me.Name_POS.Location = New System.Drawing.Point(6, 27)
         Me.Name_POS.Max_Len = 50
@@ -149,6 +150,7 @@ Partial Class Form_ACC_POS
         Me.Name_POS.TabIndex = 1
         Me.Name_POS.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.AutoSize
         Me.Name_POS.Text_Size = 280
+        Me.Name_POS.Validate_Visible = True
         Me.Name_POS.Value = ""
         '
         'IP_POS
@@ -156,9 +158,8 @@ Partial Class Form_ACC_POS
         Me.IP_POS.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.IP_POS.BackColor = System.Drawing.Color.Empty
         Me.IP_POS.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.IP_POS.Caption = "نام POS:"
+        Me.IP_POS.Caption = "IP POS:"
         Me.IP_POS.Font = New System.Drawing.Font("B Traffic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
-        Me.IP_POS.IS_Validate = True
         Me.IP_POS.Label_Size = 120
         Me.IP_POS.Location = New System.Drawing.Point(413, 27)
         Me.IP_POS.Max_Len = 50
@@ -168,7 +169,6 @@ Partial Class Form_ACC_POS
         Me.IP_POS.TabIndex = 0
         Me.IP_POS.Text_Auto_Size = ERP.Tools.UC_Object.Noe_Size.AutoSize
         Me.IP_POS.Text_Size = 280
-        Me.IP_POS.Validate_Visible = True
         Me.IP_POS.Value = ""
         '
         'Code_Branch

@@ -43,6 +43,7 @@ Public Class Form_C_Meeting
             Date_Start.Miladi_Value = xCls_Object.Start_Time.Value_NotNull
             Date_End.Miladi_Value = xCls_Object.End_Time.Value_NotNull
             ShortDescription.Value = xCls_Object.Description.Value_NotNull
+            Location_ADD.Value = xCls_Object.Location_ADD.Value_NotNull
             Code_Consultant.Value = xCls_Object.Code_Consultant.Value_NotNull
             Code_User_Notes.Value = xCls_Object.Code_User_Meeting.Value_NotNull
             Urgency.SelectedIndex = xCls_Object.Urgency.Value_NotNull
@@ -61,6 +62,7 @@ Public Class Form_C_Meeting
             .Start_Time.Value = Date_Start.Miladi_Value
             .End_Time.Value = Date_End.Miladi_Value
             .Description.Value = ShortDescription.Value
+            .Location_ADD.Value = Location_ADD.Value
             .Code_Consultant.Value = Code_Consultant.Value
             .Code_User_Meeting.Value = Code_User_Notes.Value
             ' Urgency is stored as the list index, so reordering the designer items changes the

@@ -34,6 +34,11 @@ Public Class MdiMainForm
                 Menus(xAccess.Category).DropDownItems.Add(xAccess.Caption, Nothing, Sub() Open_List(xType))
             End If
         Next
+        ' The branch settings have no list: users who have the Setting menu open its form from there.
+        Dim Menu_Setting As ToolStripMenuItem = Nothing
+        If Menus.TryGetValue(MVC_Classes.Category.Setting, Menu_Setting) AndAlso Menu_Setting.DropDownItems.Count > 0 Then
+            Menu_Setting.DropDownItems.Add(New S_Setting_Branch().Z_Caption, Nothing, Sub() Open_Setting())
+        End If
         For Each xMenu In Menus.Values
             If xMenu.DropDownItems.Count > 0 Then Menu_Main.Items.Add(xMenu)
         Next
@@ -61,6 +66,13 @@ Public Class MdiMainForm
 
     Private Sub Timer_Recive_Tick(sender As Object, e As EventArgs) Handles Timer_Recive.Tick
         Recive_ForPay()
+    End Sub
+
+    ''' <summary>The signed-in branch's settings row; a save reloads the settings (Setting_First_Load).</summary>
+    Friend Sub Open_Setting()
+        Using Mofrm As New Form_S_Setting(Public_Main.Setting_Branch.Code_S_Setting_Branch.Value_NotNull)
+            Mofrm.ShowDialog(Me)
+        End Using
     End Sub
 
     Friend Function Open_List(xTable_Type As MVC_Classes.Table_Type) As Form_List

@@ -33,8 +33,7 @@ Module Public_SMS
             MyMsg = MyMsg.Replace("AMOUNT", Val(xCls.TotalPrice.Value))
             MyMsg = MyMsg.Replace("PRICE", Val(xCls.Remaining.Value))
             MyMsg = MyMsg.Replace("DATE", xCls.Date_Reservation.Value)
-            ' For a DateTime, hh is the 12-hour clock, so 14:30 prints as 02:30.
-            MyMsg = MyMsg.Replace("TIME", String.Format("{0:hh:mm}", xCls.Start_Time.Value))
+            MyMsg = MyMsg.Replace("TIME", String.Format("{0:HH:mm}", xCls.Start_Time.Value))
             MyMsg = MyMsg.Replace("CONSULTANT", xCls.Name_Consultant.Value)
             MyMsg = MyMsg.Replace("NAME", xCls.Name_Customer.Value)
             MyMsg = MyMsg.Replace("PID", xCls.PaymentRND.Value_NotNull)

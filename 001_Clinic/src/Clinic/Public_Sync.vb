@@ -94,8 +94,8 @@ Partial Module Public_Sync
                         Dim SQL_Order As String = CLSRes.SQL_Update_RND
                         Dim ID_Result As Double
                         ' The server is told a payment was applied only after the local update
-                        ' succeeds.
-                        If Data_Data_PR(SQL_Order, xPA, ID_Result) Then
+                        ' changed a row.
+                        If Data_Data_PR(SQL_Order, xPA, ID_Result) AndAlso ID_Result > 0 Then
                             SyncData.Update_ForPay(ERP.Public.Public_Main.Zip(CStr(DT.Rows(I)(CLSP.ID_Sanad.DB_Name)), "CC", KeyWordEnc))
                         End If
                     Next

@@ -33,9 +33,24 @@ Namespace ERP.Tools
         Public Property IS_Validate As Boolean
 
         Public Sub New()
+            Lbl_Caption.Padding = New Padding(0, 0, 4, 0)
+            AddHandler Lbl_Caption.TextChanged, AddressOf Fit_Caption
+            AddHandler Lbl_Caption.SizeChanged, AddressOf Fit_Caption
+            AddHandler FontChanged, AddressOf Fit_Caption
             Controls.Add(Lbl_Validate)
             Controls.Add(Lbl_Caption)
             Size = New Size(400, 36)
+        End Sub
+
+        ' The designers' Persian face is not on this machine, and under Mono a caption's first
+        ' (rightmost) letter is drawn a few pixels past the label's edge and a caption wider than the
+        ' label wraps out of sight: the caption keeps a right margin and a font small enough for one line.
+        Private Sub Fit_Caption(sender As Object, e As EventArgs)
+            Dim xFont As Font = Font
+            While xFont.Size > 6 AndAlso TextRenderer.MeasureText(Lbl_Caption.Text, xFont).Width > Lbl_Caption.Width - Lbl_Caption.Padding.Horizontal
+                xFont = New Font(xFont.FontFamily, xFont.Size - 0.5F, xFont.Style, xFont.Unit, xFont.GdiCharSet)
+            End While
+            Lbl_Caption.Font = xFont
         End Sub
 
         ''' <summary>Puts the derived control's input beside the caption.</summary>

@@ -1,5 +1,6 @@
 ' Plain stand-in for the maker's dashboard renderer, which can't be had here. It shows the tables
-' of a given DataSet, or the dashboard files found in a folder and the database they would read.
+' of a given DataSet, or runs each dashboard definition of a folder (one query per .sql file) on the
+' database that SQL_Conn names and shows its rows in a tab named after the file. No charts.
 Namespace ERP.Tools
     Public Module Public_MDLS
         ''' <summary>The database a dashboard reads.</summary>
@@ -26,12 +27,15 @@ Namespace ERP.Tools
 
         Public Sub New(ByVal Folder As String, ByVal Conn As Public_MDLS.SQL_Conn)
             Me.New()
-            Dim Page As New TabPage("Dashboard")
-            Dim Files As New ListBox With {.Dock = DockStyle.Fill}
-            If IO.Directory.Exists(Folder) Then Files.Items.AddRange(IO.Directory.GetFiles(Folder))
-            Page.Controls.Add(Files)
-            Page.Controls.Add(New Label With {.Dock = DockStyle.Top, .Text = Conn.db_Server & " / " & Conn.db_Database})
-            Tabs.TabPages.Add(Page)
+            Dim xData As New ERP.Data.Data_Access(New ERP.Data.Data_Connection With {
+                .db_ServerName = Conn.db_Server, .db_Name = Conn.db_Database, .db_UserName = Conn.db_Username, .db_Password = Conn.db_Pass})
+            Folder = Folder.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            If Not IO.Directory.Exists(Folder) Then Return
+            For Each xFile In IO.Directory.GetFiles(Folder, "*.sql").OrderBy(Function(x) x)
+                Dim Page As New TabPage(IO.Path.GetFileNameWithoutExtension(xFile))
+                Page.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .DataSource = xData.Get_Table(IO.File.ReadAllText(xFile)), .ReadOnly = True})
+                Tabs.TabPages.Add(Page)
+            Next
         End Sub
 
         Private Sub New()
