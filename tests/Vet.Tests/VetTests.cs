@@ -137,6 +137,19 @@ namespace Vet.Tests
         }
 
         [Fact]
+        public void OvernightNightCountLeavesOutTheTimeOfDayOfTheStartDate()
+        {
+            var form = new formInspecDescription("S0000001");
+            form.Show();
+            F<CheckBox>(form, "checkBoxNumDays").Checked = true;
+            F<DateTimePicker>(form, "dateTimePicker1").Value = DateTime.Today.AddDays(-3);
+            Assert.Equal("4  คืน ", F<Label>(form, "lbldays").Text);
+            F<DateTimePicker>(form, "dateTimePicker1").Value = DateTime.Today.AddDays(-3).AddHours(23).AddMinutes(59);
+            Assert.Equal("4  คืน ", F<Label>(form, "lbldays").Text);
+            form.Close();
+        }
+
+        [Fact]
         public void SellingReportShowsTheSaleLinesOfATypeWithinTheDates()
         {
             string inRange = Sale.get_sale_code();

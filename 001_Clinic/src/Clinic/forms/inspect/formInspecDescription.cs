@@ -196,15 +196,15 @@ namespace clinic.forms.inspect
         }
 
         /// <summary>
-        /// Counts overnight nights between two dates as the rounded day difference minus one, made
-        /// positive. Example: a start 5.2 days ago gives ts = -5.2, rounded -5, minus 1 gives -6,
-        /// shown as 6 nights. A start of today gives 0 - 1 = -1, shown as 1.
+        /// Counts overnight nights between two dates as the difference in whole days (the times of
+        /// day left out) minus one, made positive. Example: a start 5 days ago at any time gives
+        /// -5, minus 1 gives -6, shown as 6 nights. A start of today gives 0 - 1 = -1, shown as 1.
         /// </summary>
         private void CheckDateDiff(DateTime st, DateTime ed)
         {
             try
             {
-                TimeSpan ts = st - ed;
+                TimeSpan ts = st.Date - ed.Date;
                 double diffDay = Math.Round(ts.TotalDays);
                 diffDay = diffDay - 1.0;
                 if (diffDay < 0.0)
@@ -212,7 +212,7 @@ namespace clinic.forms.inspect
                     diffDay = diffDay * -1.0;
                 }
                 this.lbldays.Text = diffDay.ToString() + "  คืน ";
-                // _num_day has a Minimum of 1, so a result of 0 (a start about one day ago)
+                // _num_day has a Minimum of 1, so a result of 0 (a start date of tomorrow)
                 // throws. The catch then leaves lbldays already set but _num_day unchanged.
                 this._num_day.Value = Convert.ToDecimal(diffDay);
             }
