@@ -33,7 +33,7 @@ for _ in $(seq 120); do
   sleep 0.25
 done
 if [ ! -f $D/schema-loaded ]; then
-  mariadb --socket=$SOCK -uroot <"$here/schema.sql"
+  mariadb --socket=$SOCK -uroot --default-character-set=utf8mb4 <"$here/schema.sql"
   mariadb --socket=$SOCK -uroot -e "CREATE USER 'clinic'@'127.0.0.1' IDENTIFIED BY 'clinic'; GRANT ALL ON clinic.* TO 'clinic'@'127.0.0.1';"
   touch $D/schema-loaded
 fi
