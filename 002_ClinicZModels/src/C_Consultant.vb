@@ -14,9 +14,9 @@ Public Class C_Consultant
         Z_Name_Table = "C_Consultant"
         Z_Name_PK = "Code_Consultant"
         ' SQL expression that builds the display caption as first name, a space, then last name.
-        ' Under SQL Server's default NULL handling, a NULL in either column makes the whole
-        ' caption NULL.
-        Z_Name_Caption = "FirstName + ' ' + LastName"
+        ' Under SQL Server's default NULL handling, a NULL column makes the whole caption NULL, so
+        ' the optional last name is read as empty.
+        Z_Name_Caption = "FirstName + ' ' + ISNULL(LastName, '')"
         Z_Name_Form = "Form_C_Consultant"
         Z_Category = Category.Clinic
     End Sub

@@ -10,7 +10,7 @@ Public Class C_Customer : Inherits MVC_Classes
     Public Property Gender As New V_Object("Gender", "جنسیت", V_Object.DataType.Bit, 1, True, V_Object.List_View_Type.Hide)
     Public Property Mobile As New V_Object("Mobile", "همراه", V_Object.DataType.Mobile_Number, 11, False, V_Object.List_View_Type.Show)
     Public Property Classe As New V_Object("Classe", "کلاسه پرونده", V_Object.DataType.Varchar, 10, False, V_Object.List_View_Type.Show)
-    Public Property BrithYear As New V_Object("BrithYear", "سال تولد", V_Object.DataType.Char, 1, True, V_Object.List_View_Type.Hide)
+    Public Property BrithYear As New V_Object("BrithYear", "سال تولد", V_Object.DataType.Char, 4, True, V_Object.List_View_Type.Hide)
     Public Property Description As New V_Object("Description", "توضیحات", V_Object.DataType.Varchar, 500, False, V_Object.List_View_Type.Hide)
     Public Property Code_SL_Marital As New V_Object("Code_SL_Marital", "وضعیت تاهل", False, Noe_Child.SL_Marital, V_Object.List_View_Type.Hide)
     Public Property Code_SL_Degree As New V_Object("Code_SL_Degree", "مدرک تحصیلی", False, Noe_Child.SL_Degree, V_Object.List_View_Type.Hide)

@@ -76,7 +76,7 @@ Public Class C_Session
         Me.Z_Caption = "جلسه مشاوره"
         Me.Z_Name_Table = "C_Session"
         Me.Z_Name_PK = "Code_Session"
-        Me.Z_Name_Caption = "جلسه Ltrim(Code_Session) "
+        Me.Z_Name_Caption = "'جلسه ' + Ltrim(Code_Session) "
         Me.Z_Name_Form = "Form_C_Session"
         Me.IS_Identity = True
         Me.Z_Category = EMVC.Category._Patients

@@ -17,7 +17,7 @@ Public Class C_Session_Items
         Z_Name_PK = "ID_Session"
         ' This caption is an expression over Code_Session rather than a bare column name, so
         ' renaming that column means editing this string too.
-        Z_Name_Caption = "جلسه Ltrim(Code_Session) "
+        Z_Name_Caption = "'جلسه ' + Ltrim(Code_Session) "
         Z_Name_Form = "Form_C_Session"
 
         ID_Session = New V_Object("ID_Session", "کد")

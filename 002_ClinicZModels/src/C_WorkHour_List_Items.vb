@@ -16,7 +16,7 @@ Public Class C_WorkHour_List_Items
 
         Z_Name_Table = "C_WorkHour_List_Items"
         Z_Name_PK = "ID_Session"
-        Z_Name_Caption = "جلسه Ltrim(Code_WorkHour_List) "
+        Z_Name_Caption = "'جلسه ' + Ltrim(Code_WorkHour_List) "
         Z_Name_Form = "Form_C_WorkHour_List"
         IS_UserList = False
         Z_Category = Category.Clinic

@@ -7,7 +7,7 @@ Public Class C_Workshop_Items : Inherits MVC_Classes
         Z_Name_Table = "C_Workshop_Items"
         ' The identity column ID_Workshop is the key. Code_Workshop only ties each row to a class.
         Z_Name_PK = "ID_Workshop"
-        Z_Name_Caption = "کلاس Ltrim(" & "Code_Workshop" & ") "
+        Z_Name_Caption = "'کلاس ' + Ltrim(" & "Code_Workshop" & ") "
         Z_Name_Form = "Form_C_Workshop"
         Z_Category = Category.Clinic
         IS_Identity = True

@@ -77,9 +77,9 @@ Public Class S_Setting_Branch
         Z_Caption = "تنظیمات شعبه"
         Z_Name_Table = "S_Setting_Branch"
         Z_Name_PK = "Code_S_Setting_Branch"
-        ' This is an expression that applies ltrim to the key column, not a single column name. It
+        ' This is an expression, a quoted prefix and ltrim of the key column, not a column name. It
         ' stays valid only while the key is named Code_S_Setting_Branch.
-        Z_Name_Caption = "تنظیمات + ltrim(Code_S_Setting_Branch)"
+        Z_Name_Caption = "'تنظیمات ' + ltrim(Code_S_Setting_Branch)"
         Z_Name_Form = "Form_S_Setting"
         Z_Category = ERP.Public.EMVC.Category.Zmian
         IS_UserList = False

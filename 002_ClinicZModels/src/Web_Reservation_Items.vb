@@ -9,7 +9,7 @@ Public Class Web_Reservation_Items
         Z_Caption = "رزرو آنلاین"
         Z_Name_Table = "Web_Reservation_Items"
         Z_Name_PK = "ID_Reservation_Items"
-        Z_Name_Caption = "FirstName + ' ' + LastName"
+        Z_Name_Caption = "'رزرو ' + Ltrim(Code_Reservation)"
         Z_Name_Form = "ReservationForm"
         Z_Category = Category.Clinic
 

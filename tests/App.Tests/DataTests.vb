@@ -96,4 +96,16 @@ Public Class DataTests
         Assert.True(ID > 0)
         Assert.False(Public_Reservation.Check_Reserve_Time(0, Consultant, #2031-04-01 10:50:00#))
     End Sub
+
+    <Fact>
+    Public Sub Models_Whose_Caption_Has_A_Prefix_List_Their_Captions()
+        For Each t In {MVC_Classes.Table_Type.S_Setting_Branch, MVC_Classes.Table_Type.Web_Reservation_items, MVC_Classes.Table_Type.C_Workshop_Items,
+                       MVC_Classes.Table_Type.C_Session, MVC_Classes.Table_Type.C_Session_Items, MVC_Classes.Table_Type.C_WorkHour_List_Items}
+            Dim Dt As DataTable = Nothing
+            Assert.True(Data_Fill_Combo(t, Dt), t.ToString & ": " & Last_Error)
+        Next
+        Dim Names As New DataTable
+        Assert.True(Data_Fill_Combo(MVC_Classes.Table_Type.S_Setting_Branch, Names, " WHERE Code_S_Setting_Branch = 1"), Last_Error)
+        Assert.Equal("تنظیمات 1", Names.Rows(0)("Name"))
+    End Sub
 End Class

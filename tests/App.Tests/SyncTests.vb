@@ -72,6 +72,13 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub Sync_Send_ALL_Ends_Its_Chain_When_The_Service_Fails()
+        Server.Stop()
+        Dim Chain = GetType(Public_Sync).GetField("SEND_SYNC_ALL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Run_And_Wait(AddressOf Public_Sync.Sync_Send_ALL, Function() Not CBool(Chain.GetValue(Nothing)))
+    End Sub
+
+    <Fact>
     Public Sub DZ_Data_Gives_Back_The_Zipped_Table()
         Dim DT As New DataTable("Table")
         DT.Columns.Add("ID_Sanad", GetType(Long))

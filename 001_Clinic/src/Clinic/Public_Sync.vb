@@ -59,8 +59,9 @@ Partial Module Public_Sync
     Private Sub SyncData_Send_ForPayCompleted(sender As Object,
                                        e As WS_SyncData.Send_ForPayCompletedEventArgs) Handles SyncData.Send_ForPayCompleted
         Try
-            ' The ID is resent with a leading "1", e.g. ID_Sanad 42 is sent as 142.
-            If e.ID_Sanad > 0 Then
+            ' The ID is resent with a leading "1", e.g. ID_Sanad 42 is sent as 142. A failed call has
+            ' no ID to read.
+            If e.Error Is Nothing AndAlso e.ID_Sanad > 0 Then
                 Sync_Send_Sanad(CLng("1" & LTrim(e.ID_Sanad)))
             End If
             SEND_SYNC_ALL = False
@@ -78,6 +79,7 @@ Partial Module Public_Sync
         Dim DT As New DataTable
         Dim CLSP As New Z_Models.ACC_ForPay
         Dim CLSRes As New Z_Models.C_Reservation
+        Try
         If e.Error Is Nothing Then
             Sync_Message_Recive(e.Result)
             ' Rows are processed only when the server reports success and returns data.
@@ -104,6 +106,9 @@ Partial Module Public_Sync
         Else
             PM_Error_Log("Recive_ForPayCompleted", "Sync_Error", e.Error.Message)
         End If
+        Catch ex As Exception
+            PM_Error_Log("Recive_ForPayCompleted", "Sync_Error", ex.Message)
+        End Try
         ' The chain moves on even if receiving failed.
         If SEND_SYNC_ALL = True Then Sync_Send_ForPay(0)
     End Sub
@@ -136,7 +141,9 @@ Partial Module Public_Sync
             MS.Write(bytes, 0, bytes.Length)
             ' Copying into a second Bitmap detaches it from the stream. GDI+ needs a stream-backed
             ' bitmap's stream kept open, and this one is closed next.
-            MyImage = New System.Drawing.Bitmap(New System.Drawing.Bitmap(MS))
+            Using Bitmap_MS As New System.Drawing.Bitmap(MS)
+                MyImage = New System.Drawing.Bitmap(Bitmap_MS)
+            End Using
             MS.Close()
             Return MyImage
 

@@ -12,7 +12,7 @@ Module Public_Update
         ' 3*8 + 2*7 + 1*6 = 44, giving "12344". The weight table covers 15 digits, and a remainder
         ' under 10 appends one digit, not two.
         If Max_Version < "1.2020.09.003" Then
-            If Not WS_Data.WS_Data_Data_PR("CREATE OR ALTER Function [dbo].[Get_Bank_Melat](@Noe tinyint,@Code_SN varchar(13)) returns Varchar(17) as Begin
+            If Not WS_Data.WS_Data_Data_PR("CREATE OR ALTER Function [dbo].[Get_Bank_Melat](@Noe tinyint,@Code_SN varchar(15)) returns Varchar(17) as Begin
                 declare @TC table(ID_C tinyint identity(1,1),CT tinyint)
                 insert into @TC(CT) values (8),(7),(6),(5),(4),(3),(2),(1),(9),(10),(11),(12),(13),(14),(15)
 
@@ -41,7 +41,7 @@ Module Public_Update
             ' Joins the SUB_Child names of the listed codes with " | ". Codes with no name are
             ' skipped, and SubString from 4 drops the leading separator. Each element is fetched
             ' into an int, so a non-numeric element raises a conversion error.
-            If Not WS_Data.WS_Data_Data_PR("CREATE OR ALTER Function [dbo].[Get_List](@List_Code varchar(150),@Noe_SC tinyint)  Returns varchar(250) As  Begin
+            If Not WS_Data.WS_Data_Data_PR("CREATE OR ALTER Function [dbo].[Get_List](@List_Code varchar(150),@Noe_SC tinyint)  Returns Nvarchar(500) As  Begin
                 DECLARE CUR CURSOR FOR SELECT * FROM fn_spliter(@List_Code,',')
                 DECLARE @str_Temp int
                 Declare @Name_SC varchar(50),@Return_Name Nvarchar(500) =''
@@ -108,7 +108,7 @@ Module Public_Update
             ' yields "a" and "b".
             If Not WS_Data.WS_Data_Data_PR("CREATE OR ALTER FUNCTION [dbo].[fn_Spliter](@str_Source    nvarchar(250),@Separator    nvarchar(50))RETURNS  @tbl_Result TABLE (Word NVARCHAR(250) COLLATE Arabic_CI_AS ) AS BEGIN
                 DECLARE @tbl_Temp TABLE(Word NVARCHAR(250) COLLATE Arabic_CI_AS )
-                    DECLARE @str_Temp NVARCHAR(50)
+                    DECLARE @str_Temp NVARCHAR(250)
                     SET @str_Temp = @str_Source
                     WHILE (len(@str_Temp)>0)
                     BEGIN 
@@ -162,8 +162,8 @@ Module Public_Update
             ' updates it in the same batch fails to compile.
             If Not WS_Data.WS_Data_Data_PR("ALter Table C_Session ADD ExtraPrice MONEY NOT NULL DEFAULT(0)") Then Return False
             ' Backfills from elapsed time: ElapsedTime 60 gives (60/5 - 9) = 3 times the
-            ' consultant's ExtraPrice.
-            If Not WS_Data.WS_Data_Data_PR("UPDATE S SET S.ExtraPrice = ((ElapsedTime/5)-9) * C.ExtraPrice FROM C_Session S INNER JOIN C_Consultant C ON S.Code_Consultant = C.Code_Consultant ") Then Return False
+            ' consultant's ExtraPrice. Sessions of 45 minutes or less keep 0.
+            If Not WS_Data.WS_Data_Data_PR("UPDATE S SET S.ExtraPrice = ((ElapsedTime/5)-9) * C.ExtraPrice FROM C_Session S INNER JOIN C_Consultant C ON S.Code_Consultant = C.Code_Consultant WHERE S.ElapsedTime > 45") Then Return False
         End If
         If Max_Version < "1.2021.02.020" Then
             If Not WS_Data.WS_Data_Data_PR("ALTER TABLE C_Customer ALTER COLUMN Code_SL_Marital INT NULL; ALTER TABLE C_Customer ALTER COLUMN Code_SL_Degree INT NULL;ALTER TABLE C_Customer ALTER COLUMN Code_SL_Jop INT NULL") Then Return False
