@@ -19,20 +19,43 @@ namespace Web.Tests
         static AdminController Admin(Dictionary<string, string> f = null, string upload = null) { return FakeHttp.Use(new AdminController(), f, upload); }
         static HomeController Home() { return FakeHttp.Use(new HomeController(new HomeClass())); }
 
+        // Runs AdminController's sign-in check as for /Admin/Index.
+        static ActionResult AdminCheck(AdminController admin)
+        {
+            var context = new AuthorizationContext(admin.ControllerContext, new ReflectedControllerDescriptor(typeof(AdminController)).FindAction(admin.ControllerContext, "Index"));
+            ((IAuthorizationFilter)admin).OnAuthorization(context);
+            return context.Result;
+        }
+
         [Fact]
         public void SignUpThenSignIn()
         {
             var name = Unique("u");
             var account = FakeHttp.Use(new AccountController(), upload: name + ".png");
             Assert.Equal("SignUp", ((ViewResult)account.SignupUser(name, "pw", "other", "a@b")).ViewName);
+            Assert.Equal("picture", ((ViewResult)FakeHttp.Use(new AccountController(), upload: name + ".txt").SignupUser(name, "pw", "pw", "a@b")).ViewBag.Invalid);
             Assert.Equal("/Home/Index", ((RedirectResult)account.SignupUser(name, "pw", "pw", "a@b")).Url);
-            Assert.True(File.Exists(Path.Combine(FakeHttp.Root, "Files", name + ".png")));
+            var saved = new ClinicEntities1().Users.Single(u => u.Username == name);
+            Assert.NotEqual("pw", saved.Password);
+            Assert.NotEqual(name + ".png", saved.Path);
+            Assert.True(File.Exists(Path.Combine(FakeHttp.Root, "Files", saved.Path)));
 
             Assert.Equal("SignUp", ((ViewResult)account.SignInUser(name, "wrong")).ViewName);
             Assert.Null(account.Session["user"]);
             Assert.Equal("/Home/Index", ((RedirectResult)account.SignInUser(name, "pw")).Url);
-            Assert.Equal(name + ".png", account.Session["propic"]);
-            Assert.Equal(new ClinicEntities1().Users.Single(u => u.Username == name).Id, account.Session["UID"]);
+            Assert.Equal(saved.Path, account.Session["propic"]);
+            Assert.Equal(saved.Id, account.Session["UID"]);
+        }
+
+        [Fact]
+        public void AdminPagesOpenOnlyAfterTheAdminSignIn()
+        {
+            var admin = Admin();
+            Assert.Equal("/Account/SignIn", ((RedirectResult)AdminCheck(admin)).Url);
+            admin.Session["admin"] = true; // what the built-in admin's sign-in sets
+            Assert.Null(AdminCheck(admin));
+            admin.SignOut();
+            Assert.NotNull(AdminCheck(admin));
         }
 
         [Fact]
@@ -69,13 +92,19 @@ namespace Web.Tests
         public void DoctorWithPictureIsFoundBySearch()
         {
             var pic = Unique("d") + ".jpg";
-            Admin(upload: pic).AddImage();
+            var admin = Admin(upload: pic);
+            var shown = (string)((ViewResult)admin.AddImage()).ViewBag.img;
+            Assert.Null(((ViewResult)Admin(upload: "notes.txt").AddImage()).ViewBag.img);
             var specialty = Unique("Cardio");
-            Admin().DoctorAdd("Dr. Heart", "50", "333", "Street 2", specialty, "Heart doctor");
+            Admin().DoctorAdd("Dr. Other", "40", "444", "Street 3", specialty, "Other admin");
+            admin.DoctorAdd("Dr. Heart", "50", "333", "Street 2", specialty, "Heart doctor");
+            admin.DoctorAdd("Dr. Next", "45", "555", "Street 4", specialty, "No new picture");
 
             var found = (List<Doctor>)((ViewResult)Home().Search(specialty.Substring(2))).Model;
-            Assert.Equal(pic, found.Single().Pic);
-            Assert.True(File.Exists(Path.Combine(FakeHttp.Root, "Files", pic)));
+            Assert.Equal(shown, found.Single(d => d.Name == "Dr. Heart").Pic);
+            Assert.Equal(new string[] { null, null }, found.Where(d => d.Name != "Dr. Heart").Select(d => d.Pic));
+            Assert.NotEqual(pic, shown);
+            Assert.True(File.Exists(Path.Combine(FakeHttp.Root, "Files", shown)));
             Assert.Empty((List<Doctor>)((ViewResult)Home().Search(Unique("none"))).Model);
         }
 
@@ -104,6 +133,26 @@ namespace Web.Tests
 
             Assert.Equal("ViewUsers", ((RedirectToRouteResult)Admin().UserDelete(user.Id)).RouteValues["action"]);
             Assert.DoesNotContain((List<Uinbox>)((ViewResult)Home().Usermsg()).Model, m => m.uMessage == text);
+        }
+
+        [Fact]
+        public void UserDeletesOnlyOwnMessages()
+        {
+            var db = new ClinicEntities1();
+            var user = new User { Username = Unique("u") };
+            db.Users.Add(user);
+            db.SaveChanges();
+            var msg = new Uinbox { Userid = user.Id, uMessage = "results" };
+            db.Uinboxes.Add(msg);
+            db.SaveChanges();
+
+            var home = Home();
+            Assert.Equal("/Account/SignIn", ((RedirectResult)home.DeleteMessage(msg.Id)).Url);
+            home.Session["UID"] = user.Id + 1;
+            Assert.Throws<InvalidOperationException>(() => home.DeleteMessage(msg.Id));
+            home.Session["UID"] = user.Id;
+            home.DeleteMessage(msg.Id);
+            Assert.False(new ClinicEntities1().Uinboxes.Any(m => m.Id == msg.Id));
         }
 
         [Fact]

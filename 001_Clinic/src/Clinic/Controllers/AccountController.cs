@@ -1,6 +1,8 @@
 using System;
 using System.Linq;
+using System.Security.Cryptography;
 using System.Web;
+using System.Web.Configuration;
 using System.Web.Mvc;
 using Clinic.Models;
 
@@ -63,15 +65,16 @@ namespace Clinic.Controllers
 
             ClinicEntities1 _db = new ClinicEntities1();
 
-            if (name.Equals("admin") && pass.Equals("admin"))
+            if (name.Equals(WebConfigurationManager.AppSettings["AdminName"]) && pass.Equals(WebConfigurationManager.AppSettings["AdminPassword"]))
             {
+                Session["admin"] = true;
                 return Redirect("/Admin/Index");
             }
             else
                 try
                 {
-                    bool find = _db.Users.Any(x => x.Username == name && x.Password == pass);
-                    var user = _db.Users.First(x => x.Username.Equals(name) && x.Password.Equals(pass));
+                    bool find = _db.Users.Where(x => x.Username == name).ToList().Any(x => Verify(x.Password, pass));
+                    var user = _db.Users.Where(x => x.Username.Equals(name)).ToList().First(x => Verify(x.Password, pass));
 
                     Session["Uemail"] = user;
                     if (find == true)
@@ -110,7 +113,12 @@ namespace Clinic.Controllers
 
             ClinicEntities1 _db = new ClinicEntities1();
             var file = Request.Files[0];
-            var Filename = System.IO.Path.GetFileName(file.FileName);
+            var Filename = ImageName(file);
+            if (Filename == null)
+            {
+                ViewBag.Invalid = "picture";
+                return View("SignUp");
+            }
             file.SaveAs(Server.MapPath("~/Files/" + Filename));
             var Serverpath = Filename.ToString();
 
@@ -119,7 +127,7 @@ namespace Clinic.Controllers
             User U = new User();
 
             U.Username = name;
-            U.Password = pass;
+            U.Password = Hash(pass, Guid.NewGuid().ToByteArray());
             U.Email = email;
             U.Path = Serverpath;
 
@@ -128,6 +136,32 @@ namespace Clinic.Controllers
 
             return Redirect("/Home/Index");
 
+        }
+
+        // An uploaded picture is kept only if it is an image, under a new name that no other file has.
+        internal static string ImageName(HttpPostedFileBase file)
+        {
+            var ext = System.IO.Path.GetExtension(file.FileName).ToLowerInvariant();
+            return new[] { ".jpg", ".jpeg", ".png", ".gif", ".bmp", ".webp" }.Contains(ext) ? Guid.NewGuid().ToString("N") + ext : null;
+        }
+
+        // The password is stored as base64 of a 16-byte salt and its PBKDF2 hash (48 characters).
+        static string Hash(string pass, byte[] salt)
+        {
+            using (var kdf = new Rfc2898DeriveBytes(pass, salt, 10000))
+                return Convert.ToBase64String(salt.Concat(kdf.GetBytes(20)).ToArray());
+        }
+
+        static bool Verify(string stored, string pass)
+        {
+            try
+            {
+                return Hash(pass, Convert.FromBase64String(stored).Take(16).ToArray()) == stored;
+            }
+            catch (Exception ex)
+            {
+                return false;
+            }
         }
 
 

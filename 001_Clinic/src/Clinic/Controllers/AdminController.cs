@@ -9,7 +9,13 @@ namespace Clinic.Controllers
 {
     public class AdminController : Controller
     {
-        private static string ImageName;
+        // Every admin action needs the built-in admin's sign-in (Account/SignInUser).
+        protected override void OnAuthorization(AuthorizationContext filterContext)
+        {
+            if (Session["admin"] == null)
+                filterContext.Result = Redirect("/Account/SignIn");
+        }
+
         public ActionResult Index()
         {
             ClinicEntities1 _db = new ClinicEntities1();
@@ -76,6 +82,7 @@ namespace Clinic.Controllers
 
         public ActionResult AddDoctor()
         {
+            Session["ImageName"] = null;
 
             return View();
         }
@@ -94,7 +101,8 @@ namespace Clinic.Controllers
             D.Address = Address;
             D.Specialty = Specialty;
             D.Info = Info;
-            D.Pic = ImageName;
+            D.Pic = (string)Session["ImageName"];
+            Session["ImageName"] = null;
 
 
 
@@ -113,11 +121,13 @@ namespace Clinic.Controllers
             for (int i = 0; i < Request.Files.Count; i++)
             {
                 var image = Request.Files[i];
-                var fileName = System.IO.Path.GetFileName(image.FileName);
+                var fileName = AccountController.ImageName(image);
+                if (fileName == null)
+                    continue;
                 image.SaveAs(Server.MapPath("~/Files/" + fileName));
 
                 ViewBag.img = fileName;
-                ImageName = fileName;
+                Session["ImageName"] = fileName;
             }
 
             return View("AddDoctor");
@@ -273,7 +283,7 @@ namespace Clinic.Controllers
 
         public ActionResult SignOut()
         {
-
+            Session["admin"] = null;
 
             return Redirect("/Home/Index");
 

@@ -63,8 +63,11 @@ namespace Clinic.Controllers
         }
         public ActionResult DeleteMessage(int id)
         {
+            var uid = Session["UID"] as int?;
+            if (uid == null)
+                return Redirect("/Account/SignIn");
             ClinicEntities1 ent = new ClinicEntities1();
-            Uinbox m = ent.Uinboxes.First(it => it.Id == id);
+            Uinbox m = ent.Uinboxes.First(it => it.Id == id && it.Userid == uid);
             ent.Uinboxes.Remove(m);
             ent.SaveChanges();
             return RedirectToAction("Usermsg");
