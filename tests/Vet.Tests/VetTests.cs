@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Data;
+using System.IO;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
@@ -53,6 +54,13 @@ namespace Vet.Tests
                 timer.Start();
                 body();
             }
+        }
+
+        static string NewVisit()
+        {
+            string code = Symptom.get_code();
+            DBHelper.exec("insert into symptom values(@code, 1, 1, 1, curdate(), 'ไอ', 10)", new MySqlParameter("@code", code));
+            return code;
         }
 
         static void EditName(Form form, Func<object> stored, string before)
@@ -172,6 +180,66 @@ namespace Vet.Tests
             Assert.DoesNotContain(rows, r => (string)r["sale_id"] == earlier);
             Assert.All(rows, r => Assert.Equal(1, r["product_type_id"]));
             form.Close();
+        }
+
+        [Fact]
+        public void BillsAndAccountsAreFoundByFullName()
+        {
+            string sale = Sale.get_sale_code();
+            Sale.create_sale(sale, "1", 0, "");
+            Assert.Contains(Bill.search_bill_list(cus: "สมหญิง รักสัตว์").Rows.Cast<DataRow>(), r => (string)r["sale_id"] == sale);
+            Assert.NotEmpty(Employee.get_accounts("สมชาย ใจดี").Rows);
+        }
+
+        [Fact]
+        public void DischargedStayKeepsItsNightsAndEndDateWhenSavedAgain()
+        {
+            string code = NewVisit();
+            DBHelper.exec("insert into healthcare(employee_id, healthcare_desc, symptom_code, service_charge, healthcare_status) values(1, 'ให้น้ำเกลือ', @code, 0, 'T');" +
+                "insert into overnight(symptom_code, num_days, service_charge, startdate, enddate) values(@code, 3, 900, curdate() - interval 9 day, curdate() - interval 7 day)", new MySqlParameter("@code", code));
+            var form = new formInspecDescription(code);
+            form.Show();
+            Answering(() => F<Button>(form, "buttonX4").PerformClick());
+            form.Close();
+            DBHelper.query("select num_days, service_charge, enddate from overnight where symptom_code=@code", new MySqlParameter("@code", code));
+            Assert.Equal(new object[] { 3, 900m, DateTime.Today.AddDays(-7) }, DBHelper.getResult().Rows.Cast<DataRow>().Single().ItemArray);
+        }
+
+        [Fact]
+        public void SavingEmptiedSuppliesAndAnUntickedFeeDropsTheOldLinesAndFee()
+        {
+            string code = NewVisit(), sale = Sale.get_sale_code();
+            Sale.create_sale(sale, "1", 120, code);
+            Sale.create_sale_items(sale, "1", "1", "120", "120");
+            Sale.add_service_charge(code, sale, "150");
+            var form = new formInspecDescription(code);
+            form.Show();
+            F<DataGridView>(form, "gridSale").Rows.Clear();
+            F<CheckBox>(form, "chServiceCharge").Checked = false;
+            Answering(() => F<Button>(form, "buttonX4").PerformClick());
+            form.Close();
+            DBHelper.query("select (select count(*) from sale_detail where sale_id=@sale) + (select count(*) from servicecharge where symptom_code=@code)",
+                new MySqlParameter("@sale", sale), new MySqlParameter("@code", code));
+            Assert.Equal(0L, DBHelper.getResult().Rows[0][0]);
+        }
+
+        [Fact]
+        public void PhotosOfTwoVisitsWithTheSameFileNameStayApart()
+        {
+            Directory.CreateDirectory("photos");
+            string[] codes = { NewVisit(), NewVisit() };
+            foreach (string code in codes)
+            {
+                string file = Path.Combine(Directory.CreateDirectory(code).FullName, "pet.jpg");
+                File.WriteAllText(file, code);
+                var form = new formInspecDescription(code);
+                form.Show();
+                F<OpenFileDialog>(form, "openFileDialog1").FileName = file;
+                F<TabControl>(form, "tabControl1").SelectedTab = F<TabPage>(form, "tabPage4");
+                Answering(() => F<Button>(form, "buttonX3").PerformClick(), d => d.AcceptButton.PerformClick());
+                form.Close();
+            }
+            Assert.All(codes, code => Assert.Equal(code, File.ReadAllText("photos/" + Healthcare.get_healthcare(code)["photo"])));
         }
     }
 }

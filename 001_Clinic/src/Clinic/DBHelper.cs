@@ -117,8 +117,9 @@ namespace clinic
                 da.Fill(_cussentData);
                 return true;
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                _errormessage = ex.Message;
                 return false;
             }
         }

@@ -20,13 +20,13 @@ namespace clinic.models
             }
             if (cus != "")
             {
-                where += " and  concat(customer.firstname , '' , customer.lastname)  like  \"%" + escape(cus) + "%\"  ";
+                where += " and  concat(customer.firstname , ' ' , customer.lastname)  like  \"%" + escape(cus) + "%\"  ";
             }
             if (BillStatus != "")
             {
                 where += string.Format(" and  sale.is_pay = '{0}' " , escape(BillStatus));
             }
-            string sql = "select  *,IF(overnight.overnight_id IS NULL,'F','T') as is_overnight , IF(servicecharge.sale_id IS NULL,'F','T') as is_servicecharge , sum( sale_detail.price * sale_detail.amount )  as F_sumsale , SUM(DISTINCT overnight.service_charge )   as  F_service_charge ,SUM(DISTINCT servicecharge.charge )  as F_charge ,IF(customer.customer_id IS NOT NULL , concat(customer.firstname , '' , customer.lastname),'ขายหน้าร้าน') as fullname   from sale  left join sale_detail    on sale.sale_id = sale_detail.sale_id    left join product    on product.product_id = sale_detail.product_id    left join overnight     on overnight.sale_id = sale.sale_id   left join customer     on customer.customer_id = sale.customer_id   left join servicecharge  on  servicecharge.sale_id = sale.sale_id where  1=1 and  sale.sale_id  like  \"%" + escape(sale_id) + "%\"  "+where+"  group  by  sale.sale_id  order by   sale.sale_id  asc  ";
+            string sql = "select  *,IF(overnight.overnight_id IS NULL,'F','T') as is_overnight , IF(servicecharge.sale_id IS NULL,'F','T') as is_servicecharge , sum( sale_detail.price * sale_detail.amount )  as F_sumsale , SUM(DISTINCT overnight.service_charge )   as  F_service_charge ,SUM(DISTINCT servicecharge.charge )  as F_charge ,IF(customer.customer_id IS NOT NULL , concat(customer.firstname , ' ' , customer.lastname),'ขายหน้าร้าน') as fullname   from sale  left join sale_detail    on sale.sale_id = sale_detail.sale_id    left join product    on product.product_id = sale_detail.product_id    left join overnight     on overnight.sale_id = sale.sale_id   left join customer     on customer.customer_id = sale.customer_id   left join servicecharge  on  servicecharge.sale_id = sale.sale_id where  1=1 and  sale.sale_id  like  \"%" + escape(sale_id) + "%\"  "+where+"  group  by  sale.sale_id  order by   sale.sale_id  asc  ";
             DataTable rows = new DataTable();
             DBHelper.query(sql);
             rows = DBHelper.getResult();

@@ -75,7 +75,7 @@ namespace clinic.models
         }
         public static DataTable get_accounts(string fullname)
         {
-            string sql = string.Format("SELECT  * FROM  employee  WHERE  concat(firstname , ' ' , lastname) LIKE '%{0}%'  ORDER  BY  account_id  ASC " , escape(fullname));
+            string sql = string.Format("SELECT  * FROM  employee  WHERE  concat(firstname , ' ' , lastname) LIKE '%{0}%'  ORDER  BY  employee_id  ASC " , escape(fullname));
             if (DBHelper.query(sql))
             {
                 return DBHelper.getResult();

@@ -14,12 +14,12 @@ namespace clinic.models
 
         public static bool remove_symptom(string symptom_code)
         {
-            DBHelper.exec(string.Format("delete  from  symptom where symptom_code='{0}' ", escape(symptom_code)));
-            DBHelper.exec(string.Format("delete  from  healthcare where symptom_code='{0}' ", escape(symptom_code)));
-            DBHelper.exec(string.Format("delete  from  appointment where symptom_code='{0}' ", escape(symptom_code)));
-            DBHelper.exec(string.Format("delete  from  overnight where symptom_code='{0}' ", escape(symptom_code)));
-            DBHelper.exec(string.Format("delete  from  sale where symptom_code='{0}' ", escape(symptom_code)));
-            return true;
+            bool ok = DBHelper.exec(string.Format("delete  from  symptom where symptom_code='{0}' ", escape(symptom_code)));
+            ok &= DBHelper.exec(string.Format("delete  from  healthcare where symptom_code='{0}' ", escape(symptom_code)));
+            ok &= DBHelper.exec(string.Format("delete  from  appointment where symptom_code='{0}' ", escape(symptom_code)));
+            ok &= DBHelper.exec(string.Format("delete  from  overnight where symptom_code='{0}' ", escape(symptom_code)));
+            ok &= DBHelper.exec(string.Format("delete  from  sale where symptom_code='{0}' ", escape(symptom_code)));
+            return ok;
         }
 
         public static bool get_healthcare_exists(string symptom_code)

@@ -75,8 +75,8 @@ namespace clinic.models
                 parameters.Add(new MySqlParameter("@date", date));
             }
 
-            add += "  and  concat(" +
-                    "customer.firstname , ' ' , customer.lastname , ' ' , symptom.symptom_code )  like concat('%', @keyword, '%') ";
+            add += "  and  concat_ws(' ' , " +
+                    "customer.firstname , customer.lastname , symptom.symptom_code )  like concat('%', @keyword, '%') ";
             parameters.Add(new MySqlParameter("@keyword", keyword));
 
              if(status != "") {

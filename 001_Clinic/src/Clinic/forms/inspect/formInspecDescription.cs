@@ -91,6 +91,7 @@ namespace clinic.forms.inspect
         private Label label15;
         private Label lblTotalPrice;
         private double TOTALPRICE = 0;
+        private DateTime? _overnight_end = null;
         public string sale_p_id = "";
         private Panel panel8;
         private DataGridViewTextBoxColumn Column1;
@@ -246,14 +247,19 @@ namespace clinic.forms.inspect
             dt = DBHelper.getResult();
             if (dt.Rows.Count > 0)
             {
+                // A discharged (treated) record counts its stay up to the end date saved with it.
+                if (this.rdoStatus2.Checked && dt.Rows[0]["enddate"] != DBNull.Value)
+                {
+                    this._overnight_end = (DateTime)dt.Rows[0]["enddate"];
+                }
                 this.checkBoxNumDays.Checked = true;
                 // Only the first ten characters of startdate are parsed, dropping any time part,
                 // so the value must begin with a ten-character date.
                 DateTime dateTime = models.Sale.strtodate(dt.Rows[0]["startdate"].ToString().Substring(0, 10));
                 this.dateTimePicker1.Value = dateTime;
-                // Passes today as the second date, so the night count reflects the stay up to now,
-                // not the saved num_days.
-                this.CheckDateDiff(dateTime, DateTime.Now);
+                // Passes today as the second date while the pet stays, so the night count reflects
+                // the stay up to now, not the saved num_days; a discharged record passes its end date.
+                this.CheckDateDiff(dateTime, this._overnight_end ?? DateTime.Now);
             }
             this.LoadOrder(this.symptom_code);
             this.cale_sale_total_service();
@@ -266,10 +272,9 @@ namespace clinic.forms.inspect
         private void LoadOrder(string symptom_code)
         {
             string qry = "";
-            // The left joins keep a sale with no detail rows, which produces one grid row with
-            // empty product fields. The price cell of that row fails to parse and is skipped in
-            // the total.
-            qry = string.Format("select *,sale_detail.price as sale_price  from sale  left  outer join  sale_detail on  sale.sale_id= sale_detail.sale_id  left outer join product on product.product_id = sale_detail.product_id left outer join product_type on product_type.product_type_id = product.type_product  where  sale.symptom_code = '{0}'  ", MySqlHelper.EscapeString(symptom_code));
+            // The inner join leaves out a sale with no detail rows (only a service charge or an
+            // overnight stay), so no empty product row is shown or saved again.
+            qry = string.Format("select *,sale_detail.price as sale_price  from sale  inner join  sale_detail on  sale.sale_id= sale_detail.sale_id  left outer join product on product.product_id = sale_detail.product_id left outer join product_type on product_type.product_type_id = product.type_product  where  sale.symptom_code = '{0}'  ", MySqlHelper.EscapeString(symptom_code));
             DBHelper.query(qry);
             DataTable da = new DataTable();
             da = DBHelper.getResult();
@@ -537,12 +542,12 @@ namespace clinic.forms.inspect
         /// <summary>
         /// Writes the sale. It creates a sale header if none exists for the symptom code, records
         /// overnight and service charge, then replaces all sale_detail rows with the grid. Nothing
-        /// is written when the total is 0.
+        /// is written when the total is 0 and the symptom code has no sale yet.
         /// </summary>
         private void do_create_selling()
         {
             this.cale_sale_total_service();
-            if (this.TOTALPRICE > 0.0)
+            if (this.TOTALPRICE > 0.0 || models.Sale.sale_exists(this.symptom_code) != "")
             {
                 string sale_code = "";
                 string sale_id = models.Sale.sale_exists(this.symptom_code);
@@ -638,11 +643,12 @@ namespace clinic.forms.inspect
 
         /// <summary>
         /// Column 7 edits quantity and recomputes that row's sum. Column 8 deletes the row after
-        /// confirmation. Without a try, the edit branch throws on unparsable cells.
+        /// confirmation. Header clicks (row -1) edit nothing. Without a try, the edit branch throws
+        /// on unparsable cells.
         /// </summary>
         private void gridSale_CellContentClick(object sender, DataGridViewCellEventArgs e)
         {
-            if (e.ColumnIndex == 7)
+            if (e.ColumnIndex == 7 && e.RowIndex >= 0)
             {
                 dlgEditQty dlgqty = new dlgEditQty();
                 dlgqty.amount_v.Value = Convert.ToInt32(this.gridSale.Rows[e.RowIndex].Cells[5].Value.ToString());
@@ -690,8 +696,9 @@ namespace clinic.forms.inspect
 
         /// <summary>
         /// Save button. It writes the sale first, then the treatment notes. When overnight is
-        /// ticked it sets enddate to today and writes num_days and a 300-per-night charge to the
-        /// overnight row; otherwise it deletes the overnight row.
+        /// ticked it sets enddate to today (a discharged record keeps its saved one) and writes
+        /// num_days and a 300-per-night charge to the overnight row; otherwise it deletes the
+        /// overnight row.
         /// </summary>
         private void buttonX4_Click_1(object sender, EventArgs e)
         {
@@ -717,7 +724,7 @@ namespace clinic.forms.inspect
                 }
                 // Placeholders are out of order on purpose: {2} is the symptom code and {3} is the
                 // overnight charge.
-                string sql2 = string.Format("update  overnight  set  enddate='{0}' , num_days='{1}' , service_charge ='{3}'  where  symptom_code='{2}' ", DateTime.Now.ToString("yyyy-MM-dd"), numDays, MySqlHelper.EscapeString(this.symptom_code), overnight);
+                string sql2 = string.Format("update  overnight  set  enddate='{0}' , num_days='{1}' , service_charge ='{3}'  where  symptom_code='{2}' ", (this._overnight_end ?? DateTime.Now).ToString("yyyy-MM-dd"), numDays, MySqlHelper.EscapeString(this.symptom_code), overnight);
                 DBHelper.exec(sql2);
             }
             else
@@ -729,7 +736,7 @@ namespace clinic.forms.inspect
 
         private void dateTimePicker1_ValueChanged(object sender, EventArgs e)
         {
-            this.CheckDateDiff(this.dateTimePicker1.Value, DateTime.Now);
+            this.CheckDateDiff(this.dateTimePicker1.Value, this._overnight_end ?? DateTime.Now);
             this.cale_sale_total_service();
         }
 
@@ -757,9 +764,9 @@ namespace clinic.forms.inspect
         }
 
         /// <summary>
-        /// Copies the chosen photo into the relative photos folder under its own file name and
-        /// stores only that name. An existing file of the same name is replaced, even if it belongs
-        /// to another record.
+        /// Copies the chosen photo into the relative photos folder under the symptom code with the
+        /// photo's extension and stores only that name, so records never share a file. The
+        /// record's earlier photo of the same name is replaced.
         /// </summary>
         private void buttonX3_Click_2(object sender, EventArgs e)
         {
@@ -771,6 +778,7 @@ namespace clinic.forms.inspect
                 {
                     '\\', '/'
                 });
+                filename[filename.Length - 1] = this.symptom_code + Path.GetExtension(filename[filename.Length - 1]);
                 try
                 {
                     bool flag2 = File.Exists("photos/" + filename[filename.Length - 1]);
@@ -783,8 +791,9 @@ namespace clinic.forms.inspect
                     string qry = string.Format("update  healthcare  set  photo='{0}'  where  symptom_code='{1}'  ", MySqlHelper.EscapeString(filename[filename.Length - 1]), MySqlHelper.EscapeString(this.symptom_code));
                     DBHelper.exec(qry);
                 }
-                catch (Exception)
+                catch (Exception ex)
                 {
+                    MessageBox.Show(ex.Message);
                 }
             }
         }
