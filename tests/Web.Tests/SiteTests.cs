@@ -18,6 +18,7 @@ namespace Web.Tests
         static string Unique(string s) { return s + Guid.NewGuid().ToString("N").Substring(0, 8); }
         static AdminController Admin(Dictionary<string, string> f = null, string upload = null) { return FakeHttp.Use(new AdminController(), f, upload); }
         static HomeController Home() { return FakeHttp.Use(new HomeController(new HomeClass())); }
+        static User NewUser(ClinicEntities1 db) { var user = db.Users.Add(new User { Username = Unique("u") }); db.SaveChanges(); return user; }
 
         // Runs AdminController's sign-in check as for /Admin/Index.
         static ActionResult AdminCheck(AdminController admin)
@@ -123,10 +124,7 @@ namespace Web.Tests
         [Fact]
         public void MessageToUserAppearsInItsInboxUntilTheUserIsDeleted()
         {
-            var db = new ClinicEntities1();
-            var user = new User { Username = Unique("u") };
-            db.Users.Add(user);
-            db.SaveChanges();
+            var user = NewUser(new ClinicEntities1());
             var text = Unique("results");
             Admin().SendMsgs(user.Id, text);
             Assert.Equal(user.Id, ((List<Uinbox>)((ViewResult)Home().Usermsg()).Model).Single(m => m.uMessage == text).Userid);
@@ -139,9 +137,7 @@ namespace Web.Tests
         public void UserDeletesOnlyOwnMessages()
         {
             var db = new ClinicEntities1();
-            var user = new User { Username = Unique("u") };
-            db.Users.Add(user);
-            db.SaveChanges();
+            var user = NewUser(db);
             var msg = new Uinbox { Userid = user.Id, uMessage = "results" };
             db.Uinboxes.Add(msg);
             db.SaveChanges();
