@@ -73,8 +73,8 @@ namespace Clinic.Controllers
             else
                 try
                 {
-                    bool find = _db.Users.Where(x => x.Username == name).ToList().Any(x => Verify(x.Password, pass));
                     var user = _db.Users.Where(x => x.Username.Equals(name)).ToList().First(x => Verify(x.Password, pass));
+                    bool find = user != null;
 
                     Session["Uemail"] = user;
                     if (find == true)
@@ -158,7 +158,7 @@ namespace Clinic.Controllers
             {
                 return Hash(pass, Convert.FromBase64String(stored).Take(16).ToArray()) == stored;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 return false;
             }

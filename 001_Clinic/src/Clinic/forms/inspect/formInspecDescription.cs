@@ -547,10 +547,10 @@ namespace clinic.forms.inspect
         private void do_create_selling()
         {
             this.cale_sale_total_service();
-            if (this.TOTALPRICE > 0.0 || models.Sale.sale_exists(this.symptom_code) != "")
+            string sale_id = models.Sale.sale_exists(this.symptom_code);
+            if (this.TOTALPRICE > 0.0 || sale_id != "")
             {
                 string sale_code = "";
-                string sale_id = models.Sale.sale_exists(this.symptom_code);
                 if (sale_id == "")
                 {
                     sale_code = models.Sale.get_sale_code();
