@@ -22,7 +22,7 @@ namespace Clinic.Controllers
 
             try
             {
-                var list = _db.Users.First(x => x.Username.Equals(us.Username));
+                var user = _db.Users.First(x => x.Username.Equals(us.Username));
                 return false;
             }
             catch (Exception ex)
@@ -36,15 +36,11 @@ namespace Clinic.Controllers
 
         public JsonResult CheckUserName()
         {
-            ClinicEntities1 _db = new ClinicEntities1();
-
             var Uname = Request["UserName"].ToString();
             User u = new User();
             u.Username = Uname;
 
-            var ch = checkuser(u);
-
-            if (ch == false)
+            if (checkuser(u) == false)
             {
                 return Json(true, JsonRequestBehavior.AllowGet);
             }
@@ -74,10 +70,9 @@ namespace Clinic.Controllers
                 try
                 {
                     var user = _db.Users.Where(x => x.Username.Equals(name)).ToList().First(x => Verify(x.Password, pass));
-                    bool find = user != null;
 
                     Session["Uemail"] = user;
-                    if (find == true)
+                    if (user != null)
                     {
                         Session["user"] = user;
                         Session["propic"] = user.Path;
@@ -120,7 +115,6 @@ namespace Clinic.Controllers
                 return View("SignUp");
             }
             file.SaveAs(Server.MapPath("~/Files/" + Filename));
-            var Serverpath = Filename.ToString();
 
 
 
@@ -129,7 +123,7 @@ namespace Clinic.Controllers
             U.Username = name;
             U.Password = Hash(pass, Guid.NewGuid().ToByteArray());
             U.Email = email;
-            U.Path = Serverpath;
+            U.Path = Filename;
 
             _db.Users.Add(U);
             _db.SaveChanges();
