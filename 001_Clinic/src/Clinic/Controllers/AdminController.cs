@@ -115,9 +115,6 @@ namespace Clinic.Controllers
         public ActionResult AddImage()
         {
 
-            var pic = Request["picture"];
-            ClinicEntities1 _db = new ClinicEntities1();
-
             for (int i = 0; i < Request.Files.Count; i++)
             {
                 var image = Request.Files[i];

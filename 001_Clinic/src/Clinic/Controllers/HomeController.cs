@@ -39,7 +39,6 @@ namespace Clinic.Controllers
         {
             ClinicEntities1 ent = new ClinicEntities1();
             Inbox msg = new Inbox();
-            User user = (User)Session["Uemial"];
             msg.Name = Name;
             msg.Email = email;
             msg.Message = mess;
