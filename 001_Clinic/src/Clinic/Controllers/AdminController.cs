@@ -195,17 +195,17 @@ namespace Clinic.Controllers
             try
             {
 
-                var obj = _db.Patients.First(x => x.Id == p.Id);
+                var patient = _db.Patients.First(x => x.Id == p.Id);
                 if (p.Phone != null)
                 {
-                    obj.Phone = p.Phone;
+                    patient.Phone = p.Phone;
                 }
                 if (p.Address != null)
                 {
-                    obj.Address = p.Address;
+                    patient.Address = p.Address;
                 }
 
-                _db.Entry(obj).State = System.Data.Entity.EntityState.Modified;
+                _db.Entry(patient).State = System.Data.Entity.EntityState.Modified;
                 _db.SaveChanges();
                 return RedirectToAction("UpdatePatient");
             }
@@ -227,20 +227,20 @@ namespace Clinic.Controllers
             try
             {
 
-                var obj = _db.Doctors.First(x => x.Id == d.Id);
+                var doctor = _db.Doctors.First(x => x.Id == d.Id);
                 if (d.Phone != null)
                 {
-                    obj.Phone = d.Phone;
+                    doctor.Phone = d.Phone;
                 }
                 if (d.Address != null)
                 {
-                    obj.Address = d.Address;
+                    doctor.Address = d.Address;
                 }
                 if (d.Info != null)
                 {
-                    obj.Info = d.Info;
+                    doctor.Info = d.Info;
                 }
-                _db.Entry(obj).State = System.Data.Entity.EntityState.Modified;
+                _db.Entry(doctor).State = System.Data.Entity.EntityState.Modified;
                 _db.SaveChanges();
                 return Redirect("UpdateDoctor");
             }
@@ -259,13 +259,13 @@ namespace Clinic.Controllers
         public ActionResult UserDelete(int ID)
         {
 
-            User P = null;
+            User U = null;
             ClinicEntities1 _db = new ClinicEntities1();
 
             try
             {
-                P = _db.Users.First(obj => obj.Id == ID);
-                _db.Users.Remove(P);
+                U = _db.Users.First(obj => obj.Id == ID);
+                _db.Users.Remove(U);
                 _db.SaveChanges();
 
                 return RedirectToAction("ViewUsers");
