@@ -169,10 +169,7 @@ namespace clinic.forms.inspect
             // The healthcare row is created on load, so it normally exists here. Status "F"
             // selects rdoStatus1 and any other value selects rdoStatus2.
             d = models.Healthcare.get_healthcare(this.symptom_code);
-            if (d == null)
-            {
-            }
-            else
+            if (d != null)
             {
                 try
                 {
@@ -391,7 +388,7 @@ namespace clinic.forms.inspect
             try
             {
                 string appointmentID = this.gridDataAppointment.Rows[e.RowIndex].Cells[1].Value.ToString();
-                if (!(appointmentID == ""))
+                if (appointmentID != "")
                 {
                     if (e.ColumnIndex == 5)
                     {
@@ -717,8 +714,7 @@ namespace clinic.forms.inspect
                 string sql = "select * from overnight where  symptom_code='" + MySqlHelper.EscapeString(this.symptom_code) + "'  ";
                 DBHelper.query(sql);
                 DataTable dt = DBHelper.getResult();
-                bool flag = dt.Rows.Count > 0;
-                if (!flag)
+                if (dt.Rows.Count == 0)
                 {
                     models.Sale.add_overnight(this.symptom_code, this._sale_id, this._num_day.Value.ToString(), overnight.ToString(), this.dateTimePicker1.Value.ToString("yyyy-MM-dd"));
                 }
@@ -770,8 +766,7 @@ namespace clinic.forms.inspect
         /// </summary>
         private void buttonX3_Click_2(object sender, EventArgs e)
         {
-            bool flag = this.openFileDialog1.ShowDialog() != DialogResult.Cancel;
-            if (flag)
+            if (this.openFileDialog1.ShowDialog() != DialogResult.Cancel)
             {
                 string path = this.openFileDialog1.FileName;
                 string[] filename = path.Split(new char[]
@@ -781,8 +776,7 @@ namespace clinic.forms.inspect
                 filename[filename.Length - 1] = this.symptom_code + Path.GetExtension(filename[filename.Length - 1]);
                 try
                 {
-                    bool flag2 = File.Exists("photos/" + filename[filename.Length - 1]);
-                    if (flag2)
+                    if (File.Exists("photos/" + filename[filename.Length - 1]))
                     {
                         File.Delete("photos/" + filename[filename.Length - 1]);
                     }
@@ -801,10 +795,7 @@ namespace clinic.forms.inspect
         private void pictureBox1_Click(object sender, EventArgs e)
         {
             string img = this.pictureBox1.ImageLocation;
-            if (!File.Exists(img))
-            {
-            }
-            else
+            if (File.Exists(img))
             {
                 dlgPhoto dlgPhoto = new dlgPhoto();
                 dlgPhoto.showPhoto(this.pictureBox1.ImageLocation);
@@ -813,8 +804,7 @@ namespace clinic.forms.inspect
 
         protected override void Dispose(bool disposing)
         {
-            bool flag = disposing && this.components != null;
-            if (flag)
+            if (disposing && this.components != null)
             {
                 this.components.Dispose();
             }
