@@ -143,8 +143,7 @@ namespace clinic.forms.inspect
         /// </summary>
         private void get_data()
         {
-            DataRow d = null;
-            d = models.Symptom.get_symptom_id(this.symptom_code);
+            DataRow d = models.Symptom.get_symptom_id(this.symptom_code);
             if (d == null)
             {
                 return;
@@ -237,11 +236,9 @@ namespace clinic.forms.inspect
             {
                 MessageBox.Show(ex.Message);
             }
-            string qry = "";
-            DataTable dt = new DataTable();
-            qry = string.Format("select * from overnight where  symptom_code='{0}'   limit  1", MySqlHelper.EscapeString(this.symptom_code));
+            string qry = string.Format("select * from overnight where  symptom_code='{0}'   limit  1", MySqlHelper.EscapeString(this.symptom_code));
             DBHelper.query(qry);
-            dt = DBHelper.getResult();
+            DataTable dt = DBHelper.getResult();
             if (dt.Rows.Count > 0)
             {
                 // A discharged (treated) record counts its stay up to the end date saved with it.
@@ -268,13 +265,11 @@ namespace clinic.forms.inspect
         /// </summary>
         private void LoadOrder(string symptom_code)
         {
-            string qry = "";
             // The inner join leaves out a sale with no detail rows (only a service charge or an
             // overnight stay), so no empty product row is shown or saved again.
-            qry = string.Format("select *,sale_detail.price as sale_price  from sale  inner join  sale_detail on  sale.sale_id= sale_detail.sale_id  left outer join product on product.product_id = sale_detail.product_id left outer join product_type on product_type.product_type_id = product.type_product  where  sale.symptom_code = '{0}'  ", MySqlHelper.EscapeString(symptom_code));
+            string qry = string.Format("select *,sale_detail.price as sale_price  from sale  inner join  sale_detail on  sale.sale_id= sale_detail.sale_id  left outer join product on product.product_id = sale_detail.product_id left outer join product_type on product_type.product_type_id = product.type_product  where  sale.symptom_code = '{0}'  ", MySqlHelper.EscapeString(symptom_code));
             DBHelper.query(qry);
-            DataTable da = new DataTable();
-            da = DBHelper.getResult();
+            DataTable da = DBHelper.getResult();
             for (int i = 0; i < da.Rows.Count; i++)
             {
                 DataRow dr = da.Rows[i];
@@ -291,14 +286,12 @@ namespace clinic.forms.inspect
             }
             qry = string.Format("select * from overnight where   symptom_code='{0}' ", MySqlHelper.EscapeString(symptom_code));
             DBHelper.query(qry);
-            DataTable dt = new DataTable();
-            dt = DBHelper.getResult();
+            DataTable dt = DBHelper.getResult();
             if (dt.Rows.Count > 0 && this.rdoStatus2.Checked)
             {
             }
             qry = string.Format("select * from servicecharge where   symptom_code='{0}' ", MySqlHelper.EscapeString(symptom_code));
             DBHelper.query(qry);
-            dt = new DataTable();
             dt = DBHelper.getResult();
             if (dt.Rows.Count > 0)
             {
@@ -362,8 +355,7 @@ namespace clinic.forms.inspect
         /// </summary>
         private void load_appointment()
         {
-            DataTable dt = new DataTable();
-            dt = models.Appointment.get_appointment(this.symptom_code);
+            DataTable dt = models.Appointment.get_appointment(this.symptom_code);
             dt.TableName = "appointment";
             this.gridDataAppointment.Rows.Clear();
             for (int i = 0; i < dt.Rows.Count; i++)
@@ -453,10 +445,9 @@ namespace clinic.forms.inspect
                         this.gridSale.Rows.RemoveAt(i);
                     }
                 }
-                double sumprice = 0.0;
                 dialogQty dlgQty = new dialogQty();
                 int Qty = dlgQty.getQty() + Qty_add;
-                sumprice = (double)Qty * Convert.ToDouble(dataRow["price"].ToString());
+                double sumprice = (double)Qty * Convert.ToDouble(dataRow["price"].ToString());
                 this.gridSale.Rows.Add(new string[]
 				{
 					Price.ToString(),
@@ -573,8 +564,7 @@ namespace clinic.forms.inspect
                 }
                 else
                 {
-                    string sql = "";
-                    sql = string.Format("delete  from   overnight  where  symptom_code='{0}' ", MySqlHelper.EscapeString(this.symptom_code));
+                    string sql = string.Format("delete  from   overnight  where  symptom_code='{0}' ", MySqlHelper.EscapeString(this.symptom_code));
                     DBHelper.exec(sql);
                 }
                 if (this.chServiceCharge.Checked && this._serviceChagre.Value > 0m)
@@ -586,10 +576,9 @@ namespace clinic.forms.inspect
                 {
                     DBHelper.exec("delete from servicecharge where symptom_code=@symptom_code", new MySqlParameter("@symptom_code", this.symptom_code));
                 }
-                string sql2 = "";
                 // Deleting the detail rows before reinserting keeps the saved lines equal to the
                 // grid. A failed insert in the loop below leaves that line missing.
-                sql2 = string.Format("delete  from  sale_detail where  sale_id='{0}' ", MySqlHelper.EscapeString(sale_code));
+                string sql2 = string.Format("delete  from  sale_detail where  sale_id='{0}' ", MySqlHelper.EscapeString(sale_code));
                 DBHelper.exec(sql2);
                 for (int i = 0; i < this.gridSale.Rows.Count; i++)
                 {
