@@ -447,7 +447,7 @@ namespace clinic.forms.inspect
                 }
                 dialogQty dlgQty = new dialogQty();
                 int Qty = dlgQty.getQty() + Qty_add;
-                double sumprice = (double)Qty * Convert.ToDouble(dataRow["price"].ToString());
+                double sumprice = Qty * Convert.ToDouble(dataRow["price"].ToString());
                 this.gridSale.Rows.Add(new string[]
 				{
 					Price.ToString(),
@@ -641,7 +641,7 @@ namespace clinic.forms.inspect
                 int Qty = dlgqty.getQty();
                 this.gridSale.Rows[e.RowIndex].Cells[5].Value = Qty;
                 double price = Convert.ToDouble(this.gridSale.Rows[e.RowIndex].Cells[4].Value.ToString());
-                double sum = (double)Qty * price;
+                double sum = Qty * price;
                 this.gridSale.Rows[e.RowIndex].Cells[6].Value = sum.ToString();
                 this.autorun();
                 this.cale_sale_total_service();
@@ -699,7 +699,7 @@ namespace clinic.forms.inspect
                 // Reads the night count from the first word of lbldays, which CheckDateDiff fills
                 // when the box is ticked or the start date changes.
                 int numDays = Convert.ToInt32(days[0]);
-                float overnight = (float)numDays * 300f;
+                float overnight = numDays * (float)AppConfig.overnight;
                 string sql = "select * from overnight where  symptom_code='" + MySqlHelper.EscapeString(this.symptom_code) + "'  ";
                 DBHelper.query(sql);
                 DataTable dt = DBHelper.getResult();
