@@ -431,9 +431,9 @@ namespace clinic.forms.inspect
             DataRow dataRow = pdlg.ShowSelectProductDialog();
             if (dataRow != null)
             {
-                // Price here is really the next row number, written to the first column; autorun
+                // The next row number, written to the first column; autorun
                 // renumbers afterward anyway.
-                int Price = this.gridSale.Rows.Count + 1;
+                int rowNumber = this.gridSale.Rows.Count + 1;
                 int Qty_add = 0;
                 for (int i = 0; i < this.gridSale.Rows.Count; i++)
                 {
@@ -450,7 +450,7 @@ namespace clinic.forms.inspect
                 double sumprice = Qty * Convert.ToDouble(dataRow["price"].ToString());
                 this.gridSale.Rows.Add(new string[]
 				{
-					Price.ToString(),
+					rowNumber.ToString(),
 					dataRow["product_id"].ToString(),
 					dataRow["name"].ToString(),
 					dataRow["product_type_name"].ToString(),
