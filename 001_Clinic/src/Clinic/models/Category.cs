@@ -53,20 +53,20 @@ namespace clinic.models
             }
             return null;
         }
-        public static void updateproducttype(string id, string movie_type_name)
+        public static void updateproducttype(string id, string product_type_name)
         {
             string query =
                 "update  product_type  set product_type_name=@name  " +
                 "where  product_type_id=@id   ";
-            DBHelper.exec(query, new MySqlParameter("@name", movie_type_name), new MySqlParameter("@id", id));
+            DBHelper.exec(query, new MySqlParameter("@name", product_type_name), new MySqlParameter("@id", id));
         }
 
-        public static void update(string id, string movie_type_name)
+        public static void update(string id, string category_name)
         {
             string query =
                 "update  pet_category  set category_name=@name  " +
                 "where  pet_category_id=@id   ";
-            DBHelper.exec(query, new MySqlParameter("@name", movie_type_name), new MySqlParameter("@id", id));
+            DBHelper.exec(query, new MySqlParameter("@name", category_name), new MySqlParameter("@id", id));
         }
 
         public static DataTable search()
@@ -87,12 +87,12 @@ namespace clinic.models
             return DBHelper.getResult();
         }
 
-        public static bool addProductType(string pet_category_name)
+        public static bool addProductType(string product_type_name)
         {
             string query =
                 "insert  into  product_type  " +
                 "values(null , @name , 'Y')  ";
-            if (DBHelper.exec(query, new MySqlParameter("@name", pet_category_name)))
+            if (DBHelper.exec(query, new MySqlParameter("@name", product_type_name)))
             {
                 return true;
             }

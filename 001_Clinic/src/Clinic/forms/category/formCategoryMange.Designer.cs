@@ -110,7 +110,7 @@ namespace clinic.forms.category
             this.Padding = new System.Windows.Forms.Padding(10);
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "แก้ไขข้อมูลประเภทสัตว์เลี้ยง";
-            this.Load += new System.EventHandler(this.formMovieTypeMange_Load);
+            this.Load += new System.EventHandler(this.formCategoryMange_Load);
             this.groupBox1.ResumeLayout(false);
             this.groupBox1.PerformLayout();
             this.ResumeLayout(false);

@@ -42,7 +42,7 @@ namespace clinic.forms.category
             Close();
         }
 
-        private void formMovieTypeMange_Load(object sender, EventArgs e)
+        private void formCategoryMange_Load(object sender, EventArgs e)
         {
             DataRow row = models.Category.get_id(_id);
             if (row == null)
