@@ -10,34 +10,34 @@ namespace clinic.models
     {
         public static void remove_symptom(string symptom_code) {
 
-            string queryOvernight = "";
+            string query = "";
 
             DataTable salelist = Sale.get_sale_by_code(symptom_code);
             for (int i = 0; i < salelist.Rows.Count; i++)
             {
-                queryOvernight = "delete  from  sale_detail  where  sale_id=@sale_id  ";
-                DBHelper.exec(queryOvernight, new MySqlParameter("@sale_id", salelist.Rows[i]["sale_id"].ToString()));
-                queryOvernight = "delete  from  overnight  where  sale_id=@sale_id  ";
-                DBHelper.exec(queryOvernight, new MySqlParameter("@sale_id", salelist.Rows[i]["sale_id"].ToString()));
+                query = "delete  from  sale_detail  where  sale_id=@sale_id  ";
+                DBHelper.exec(query, new MySqlParameter("@sale_id", salelist.Rows[i]["sale_id"].ToString()));
+                query = "delete  from  overnight  where  sale_id=@sale_id  ";
+                DBHelper.exec(query, new MySqlParameter("@sale_id", salelist.Rows[i]["sale_id"].ToString()));
             }
 
 
-            queryOvernight = "delete  from  appointment  where  symptom_code=@symptom_code  ";
-            DBHelper.exec(queryOvernight, new MySqlParameter("@symptom_code", symptom_code));
+            query = "delete  from  appointment  where  symptom_code=@symptom_code  ";
+            DBHelper.exec(query, new MySqlParameter("@symptom_code", symptom_code));
 
-            queryOvernight = "delete  from  sale  where  symptom_code=@symptom_code  ";
-            DBHelper.exec(queryOvernight, new MySqlParameter("@symptom_code", symptom_code));
+            query = "delete  from  sale  where  symptom_code=@symptom_code  ";
+            DBHelper.exec(query, new MySqlParameter("@symptom_code", symptom_code));
 
-            queryOvernight = "delete  from  symptom  where  symptom_code=@symptom_code  ";
-            DBHelper.exec(queryOvernight, new MySqlParameter("@symptom_code", symptom_code));
-
-
-            queryOvernight = "delete  from  healthcare  where  symptom_code=@symptom_code  ";
-            DBHelper.exec(queryOvernight, new MySqlParameter("@symptom_code", symptom_code));
+            query = "delete  from  symptom  where  symptom_code=@symptom_code  ";
+            DBHelper.exec(query, new MySqlParameter("@symptom_code", symptom_code));
 
 
-            queryOvernight = "delete  from  servicecharge  where  symptom_code=@symptom_code  ";
-            DBHelper.exec(queryOvernight, new MySqlParameter("@symptom_code", symptom_code));
+            query = "delete  from  healthcare  where  symptom_code=@symptom_code  ";
+            DBHelper.exec(query, new MySqlParameter("@symptom_code", symptom_code));
+
+
+            query = "delete  from  servicecharge  where  symptom_code=@symptom_code  ";
+            DBHelper.exec(query, new MySqlParameter("@symptom_code", symptom_code));
         }
 
         public static DataRow get_symptom_id(string symptom_code) {
