@@ -39,8 +39,7 @@ namespace clinic.models
         /// <param name="symptom_code">รหัสอาการ</param>
         public static void create_healthcare_not_exists(string symptom_code)
         {
-            bool rs = get_healthcare_exists(symptom_code);
-            if (rs == false)
+            if (!get_healthcare_exists(symptom_code))
             {
 
                 DataRow row = Symptom.get_symptom_id(symptom_code);
