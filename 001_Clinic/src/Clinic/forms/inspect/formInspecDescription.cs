@@ -484,7 +484,7 @@ namespace clinic.forms.inspect
                     double sum = qty * price;
                     totalprice += sum;
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
                 }
             }
@@ -498,7 +498,7 @@ namespace clinic.forms.inspect
                 {
                     ServiceCharges = Convert.ToDouble(this._serviceChagre.Value);
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
                 }
             }
@@ -587,7 +587,7 @@ namespace clinic.forms.inspect
                         models.Sale.create_sale_items(sale_code, this.gridSale.Rows[i].Cells[1].Value.ToString(), this.gridSale.Rows[i].Cells[5].Value.ToString(), this.gridSale.Rows[i].Cells[4].Value.ToString(), this.gridSale.Rows[i].Cells[6].Value.ToString());
                         sum_total += Convert.ToDouble(this.gridSale.Rows[i].Cells[6].Value.ToString());
                     }
-                    catch (Exception ex)
+                    catch (Exception)
                     {
                     }
                 }
