@@ -295,9 +295,8 @@ namespace clinic.forms.inspect
             dt = DBHelper.getResult();
             if (dt.Rows.Count > 0)
             {
-                DataRow dataRow = dt.Rows[0];
                 // Loading a charge of 0 throws, because _serviceChagre has a Minimum of 1.
-                this._serviceChagre.Value = Convert.ToDecimal(dataRow["charge"].ToString());
+                this._serviceChagre.Value = Convert.ToDecimal(dt.Rows[0]["charge"].ToString());
                 this.chServiceCharge.Checked = true;
             }
         }
