@@ -249,11 +249,11 @@ namespace clinic.forms.inspect
                 this.checkBoxNumDays.Checked = true;
                 // Only the first ten characters of startdate are parsed, dropping any time part,
                 // so the value must begin with a ten-character date.
-                DateTime dateTime = models.Sale.strtodate(dt.Rows[0]["startdate"].ToString().Substring(0, 10));
-                this.dateTimePicker1.Value = dateTime;
+                DateTime startDate = models.Sale.strtodate(dt.Rows[0]["startdate"].ToString().Substring(0, 10));
+                this.dateTimePicker1.Value = startDate;
                 // Passes today as the second date while the pet stays, so the night count reflects
                 // the stay up to now, not the saved num_days; a discharged record passes its end date.
-                this.CheckDateDiff(dateTime, this._overnight_end ?? DateTime.Now);
+                this.CheckDateDiff(startDate, this._overnight_end ?? DateTime.Now);
             }
             this.LoadOrder(this.symptom_code);
             this.cale_sale_total_service();
@@ -427,8 +427,8 @@ namespace clinic.forms.inspect
         private void buttonX2_Click(object sender, EventArgs e)
         {
             ProductDialog pdlg = new ProductDialog();
-            DataRow dataRow = pdlg.ShowSelectProductDialog();
-            if (dataRow != null)
+            DataRow product = pdlg.ShowSelectProductDialog();
+            if (product != null)
             {
                 // The next row number, written to the first column; autorun
                 // renumbers afterward anyway.
@@ -436,7 +436,7 @@ namespace clinic.forms.inspect
                 int Qty_add = 0;
                 for (int i = 0; i < this.gridSale.Rows.Count; i++)
                 {
-                    if (this.gridSale.Rows[i].Cells[1].Value.ToString() == dataRow["product_id"].ToString())
+                    if (this.gridSale.Rows[i].Cells[1].Value.ToString() == product["product_id"].ToString())
                     {
                         Qty_add = Convert.ToInt32(this.gridSale.Rows[i].Cells[5].Value.ToString());
                         // Removing row i inside a forward loop skips the row that moves into slot
@@ -446,14 +446,14 @@ namespace clinic.forms.inspect
                 }
                 dialogQty dlgQty = new dialogQty();
                 int Qty = dlgQty.getQty() + Qty_add;
-                double sumprice = Qty * Convert.ToDouble(dataRow["price"].ToString());
+                double sumprice = Qty * Convert.ToDouble(product["price"].ToString());
                 this.gridSale.Rows.Add(new string[]
 				{
 					rowNumber.ToString(),
-					dataRow["product_id"].ToString(),
-					dataRow["name"].ToString(),
-					dataRow["product_type_name"].ToString(),
-					dataRow["price"].ToString(),
+					product["product_id"].ToString(),
+					product["name"].ToString(),
+					product["product_type_name"].ToString(),
+					product["price"].ToString(),
 					Qty.ToString(),
 					sumprice.ToString()
 				});
