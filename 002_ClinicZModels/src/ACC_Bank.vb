@@ -28,12 +28,12 @@ Public Class ACC_Bank
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bol, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Hide)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Hide)
     ''' <summary>
     ''' Unlike ACC_POS, the branch code here is shown in the list view.
     ''' </summary>
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Show, True)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Show, True)
 
 
 End Class

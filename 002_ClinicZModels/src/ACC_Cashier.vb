@@ -24,12 +24,12 @@ Public Class ACC_Cashier
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bol, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Hide)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Hide)
     ''' <summary>
     ''' Unlike ACC_POS and ACC_Bank, this call passes no sixth argument to V_Object.
     ''' </summary>
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", True, 101, V_Object.List_View_Type.Hide)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", True, Table_Type.S_Branch, V_Object.List_View_Type.Hide)
 
 
 End Class

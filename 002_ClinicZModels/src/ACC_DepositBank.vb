@@ -9,7 +9,7 @@ Public Class ACC_DepositBank
     Inherits MVC_Classes
 
     Sub New()
-        Me.Z_Type = 221 ''221
+        Me.Z_Type = Table_Type.ACC_DepositBank
         Me.Z_Caption = "واریز به بانک"
         Me.Z_Name_Table = "ACC_DepositBank"
         Me.Z_Name_PK = "Code_DepositBank"
@@ -22,7 +22,7 @@ Public Class ACC_DepositBank
         Me.Z_Category = EMVC.Category.Acountant
     End Sub
     Public Property Code_DepositBank As New V_Object("Code_DepositBank", "کد واریز به بانک", V_Object.DataType.Integer_, , True, V_Object.List_View_Type.Visible)
-    Public Property Code_Bank As New V_Object("Code_Bank", "کد بانک", True, 202, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
+    Public Property Code_Bank As New V_Object("Code_Bank", "کد بانک", True, Table_Type.ACC_Bank, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
     Public Property Date_DepositBank As New V_Object("Date_DepositBank", "تاریخ", V_Object.DataType.PersianDate, , True, V_Object.List_View_Type.Visible)
     Public Property Price_Cash As New V_Object("Price_Cash", "مبلغ واریزی", V_Object.DataType.Money, , True, V_Object.List_View_Type.Visible)
     ''' <summary>
@@ -33,7 +33,7 @@ Public Class ACC_DepositBank
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bool, , True, V_Object.List_View_Type.Invisible)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, , True, V_Object.List_View_Type.Invisible)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, , True, V_Object.List_View_Type.Invisible)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Invisible, False, V_Object.DataType.String_)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Invisible, False, V_Object.DataType.String_)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String_, 50, True, V_Object.List_View_Type.Invisible)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", True, 101, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", True, Table_Type.S_Branch, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
 End Class

@@ -27,12 +27,12 @@ Public Class ACC_POS
     ''' The column name matches the key of ACC_Bank, so each terminal refers to one bank account.
     ''' This call uses the other V_Object overload, which takes no DataType.
     ''' </summary>
-    Public Property Code_Bank As New V_Object("Code_Bank", "حساب بانکی", True, 202, V_Object.List_View_Type.Hide, True)
+    Public Property Code_Bank As New V_Object("Code_Bank", "حساب بانکی", True, Table_Type.ACC_Bank, V_Object.List_View_Type.Hide, True)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bol, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Dat, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Hide)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Hide)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Hide, True)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Hide, True)
 
 End Class

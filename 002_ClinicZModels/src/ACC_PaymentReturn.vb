@@ -9,7 +9,7 @@ Public Class ACC_PaymentReturn
     Inherits MVC_Classes
 
     Sub New()
-        Me.Z_Type = 213
+        Me.Z_Type = Table_Type.ACC_PaymentReturn
         Me.Z_Caption = "برگشت وجه"
         Me.Z_Name_Table = "ACC_PaymentReturn"
         Me.Z_Name_PK = "Code_PaymentReturn"
@@ -27,9 +27,9 @@ Public Class ACC_PaymentReturn
     ''' </summary>
     Public Property Code_SL_Return As New V_Object("Code_SL_Return", "علت برگشت", True, EMVC.Noe_Child.AccountDocumentarySL, V_Object.List_View_Type.Visible)
     Public Property PriceReturn As New V_Object("PriceReturn", "مبلغ", V_Object.DataType.Money, , True, V_Object.List_View_Type.Visible)
-    Public Property Code_Reservation As New V_Object("Code_Reservation", "کد رزرو", False, 165, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
-    Public Property Code_Session As New V_Object("Code_Session", "کد جلسه", False, 170, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
-    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, 201, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
+    Public Property Code_Reservation As New V_Object("Code_Reservation", "کد رزرو", False, Table_Type.C_Reservation, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
+    Public Property Code_Session As New V_Object("Code_Session", "کد جلسه", False, Table_Type.C_Session, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
+    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, Table_Type.ACC_Cashier, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
     ''' <summary>
     ''' This is a virtual field, not a stored column. Its DB name is a correlated subquery that
     ''' reads the cashier name matched on Code_Cashier. It must stay declared after Code_Cashier
@@ -42,7 +42,7 @@ Public Class ACC_PaymentReturn
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bool, , True, V_Object.List_View_Type.Invisible)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, , True, V_Object.List_View_Type.Invisible)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, , True, V_Object.List_View_Type.Invisible)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Invisible, False, V_Object.DataType.String_)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Invisible, False, V_Object.DataType.String_)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String_, 50, True, V_Object.List_View_Type.Invisible)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Invisible, True, V_Object.DataType.String_)
 End Class

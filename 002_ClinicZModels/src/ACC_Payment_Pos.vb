@@ -25,9 +25,9 @@ Public Class ACC_Payment_Pos
     Public Property Price As New V_Object("Price", "مبلغ", V_Object.DataType.Price, 0, True, V_Object.List_View_Type.Main_Show)
     Public Property Code_Reference As New V_Object("Code_Reference", "شماره ارجاع", V_Object.DataType.BigInt, 0, True, V_Object.List_View_Type.Main_Show)
     Public Property Code_Tracking As New V_Object("Code_Tracking", "کد رهگیری", V_Object.DataType.BigInt, 0, False, V_Object.List_View_Type.Main_Show)
-    Public Property Code_Reservation As New V_Object("Code_Reservation", "کد رزرو", False, 165, V_Object.List_View_Type.Main_Show, True, V_Object.DataType.BigInt)
-    Public Property Code_Session As New V_Object("Code_Session", "کد جلسه", False, 170, V_Object.List_View_Type.Main_Show, True, V_Object.DataType.BigInt)
-    Public Property Code_POS As New V_Object("Code_POS", "کد POS", True, 203, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_Reservation As New V_Object("Code_Reservation", "کد رزرو", False, Table_Type.C_Reservation, V_Object.List_View_Type.Main_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_Session As New V_Object("Code_Session", "کد جلسه", False, Table_Type.C_Session, V_Object.List_View_Type.Main_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_POS As New V_Object("Code_POS", "کد POS", True, Table_Type.ACC_POS, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
     ''' <summary>
     ''' Builds a correlated subquery that reads the terminal name from ACC_POS by matching Code_POS.
     ''' Table_TMP is the outer table's alias. This relies on Code_POS being declared above, since
@@ -38,7 +38,7 @@ Public Class ACC_Payment_Pos
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Byte, 0, True, V_Object.List_View_Type.Property_Show)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Property_Show)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Property_Show)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Property_Show, False, V_Object.DataType.BigInt)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Property_Show, False, V_Object.DataType.BigInt)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NVarchar, 50, True, V_Object.List_View_Type.Property_Show)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
 End Class

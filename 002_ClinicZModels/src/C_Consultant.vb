@@ -48,7 +48,7 @@ Public Class C_Consultant
     ''' This uses the other V_Object overload: flag and number come before the list mode, and the
     ''' data type is last.
     ''' </summary>
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 130, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
     ''' <summary>
     ''' Size 20000 is above the 4000-character limit of a sized SQL Server nvarchar column.
     ''' </summary>
@@ -56,7 +56,7 @@ Public Class C_Consultant
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Byte, 0, True, V_Object.List_View_Type.Property_Show)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Property_Show)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Property_Show)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Property_Show, False, V_Object.DataType.BigInt)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Property_Show, False, V_Object.DataType.BigInt)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NVarchar, 50, True, V_Object.List_View_Type.Property_Show)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Property_Show, True, V_Object.DataType.BigInt)
 End Class

@@ -24,8 +24,8 @@ Public Class C_Meeting
     ''' The column is Date_C_Meeting rather than the property name, so SQL must use DB_Name.
     ''' </summary>
     Public Property Date_Meeting As New V_Object("Date_C_Meeting", "تاریخ قرار ملاقات", DataType.Date, 10, True, List_View_Type.IS_Master)
-    Public Property Code_User_Meeting As New V_Object("Code_User_Meeting", "کد همکار", False, 110, List_View_Type.SYS1, False)
-    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", False, 150, List_View_Type.SYS1, data_Type:=DataType.Int64)
+    Public Property Code_User_Meeting As New V_Object("Code_User_Meeting", "کد همکار", False, Table_Type.S_User_Setting, List_View_Type.SYS1, False)
+    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", False, Table_Type.C_Consultant, List_View_Type.SYS1, data_Type:=DataType.Int64)
     ''' <summary>
     ''' Correlated subquery that looks up the consultant's last name by matching Code_Consultant
     ''' against C_Consultant, aliased F2. It reads Code_Consultant.DB_Name, so Code_Consultant must
@@ -45,8 +45,8 @@ Public Class C_Meeting
     Public Property Status As New V_Object("Status", "وضعیت", DataType.Enum_, 0, , List_View_Type.SYS1)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", DataType.Time, 0, , List_View_Type.SYS1)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", DataType.Time, 0, , List_View_Type.SYS1)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, List_View_Type.SYS1, False)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, List_View_Type.SYS1, False)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", , 50, , List_View_Type.SYS1)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, List_View_Type.SYS1, data_Type:=DataType.Int64)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, List_View_Type.SYS1, data_Type:=DataType.Int64)
 
 End Class

@@ -11,13 +11,13 @@ Public Class C_Reservation
     End Sub
 
     Public Property Code_Reservation As New V_Object("Code_Reservation", "کد نوبت", V_Object.DataType.D_Numeric, 0, True, V_Object.List_View_Type.Primary_Key)
-    Public Property Code_Customer As New V_Object("Code_Customer", "کد مراجع", True, 160, V_Object.List_View_Type.record, True)
+    Public Property Code_Customer As New V_Object("Code_Customer", "کد مراجع", True, Table_Type.C_Customer, V_Object.List_View_Type.record, True)
     ''' <summary>
     ''' These lookups are correlated through Table_TMP and Code_Customer on each row.
     ''' </summary>
     Public Property Classe As New V_Object($"(Select {New C_Customer().Classe.DB_Name} From {New C_Customer().Z_Name_Table} F2 Where {Table_TMP}.{Code_Customer.DB_Name}= F2.{Code_Customer.DB_Name})", "کلاسه", V_Object.DataType.D_NVarchar, 50, True, V_Object.List_View_Type.Search)
     Public Property Date_Reservation As New V_Object("Date_Reservation", "تاریخ نوبت", V_Object.DataType.D_Date, 10, True, V_Object.List_View_Type.Primary_Key)
-    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, 150, V_Object.List_View_Type.record, True)
+    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, Table_Type.C_Consultant, V_Object.List_View_Type.record, True)
     Public Property Name_Consultant As New V_Object($"(Select {New C_Consultant().LastName.DB_Name} From {New C_Consultant().Z_Name_Table} F2 Where {Table_TMP}.{Code_Consultant.DB_Name}= F2.{Code_Consultant.DB_Name})", "مشاور", V_Object.DataType.D_NVarchar, 50, True, V_Object.List_View_Type.Search)
     ''' <summary>
     ''' If either the first or the last name is NULL, the whole name comes out NULL.
@@ -61,9 +61,9 @@ Public Class C_Reservation
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.D_Bit, 0, True, V_Object.List_View_Type.Primary_Key)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.D_Time, 0, True, V_Object.List_View_Type.record)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.D_Time, 0, True, V_Object.List_View_Type.record)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.record, False)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.record, False)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.D_NVarchar, 50, True, V_Object.List_View_Type.record)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.record, True)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.record, True)
 
     Public Function SQL_SMS_Send(Code_Reservation As Double) As String
         Return $"Select dbo.FN_SMS_Send_Reservation({Code_Reservation})"

@@ -11,14 +11,14 @@ Public Class C_Session
     Public Property Code_Session As New EMVC.V_Object("Code_Session", "کد جلسه", EMVC.V_Object.DataType._Int, 0, True, EMVC.V_Object.List_View_Type.Summary)
     Public Property NEWID_Reserv As New EMVC.V_Object("NEWID_Reserv", "NEWID_Reserv", EMVC.V_Object.DataType._Guid, 0, False, EMVC.V_Object.List_View_Type.Detail)
     Public Property Date_Reservation As New EMVC.V_Object("Date_Reservation", "تاریخ جلسه", EMVC.V_Object.DataType._Date, 10, True, EMVC.V_Object.List_View_Type.Summary)
-    Public Property Code_Consultant As New EMVC.V_Object("Code_Consultant", "کد مشاور", True, 150, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_Consultant As New EMVC.V_Object("Code_Consultant", "کد مشاور", True, Table_Type.C_Consultant, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
     ''' <summary>
     ''' Correlated subquery on the consultant table, matched through the Table_TMP alias. It reads
     ''' Code_Consultant.DB_Name, so it must stay declared after Code_Consultant: initializers run in
     ''' textual order, and an earlier position would hit an uninitialized field.
     ''' </summary>
     Public Property Name_Consultant As New EMVC.V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New C_Consultant().LastName.DB_Name, New C_Consultant().Z_Name_Table, Table_TMP, Code_Consultant.DB_Name), "مشاور", EMVC.V_Object.DataType._String, 50, True, EMVC.V_Object.List_View_Type.Joint)
-    Public Property Code_Customer As New EMVC.V_Object("Code_Customer", "کد مراجع", True, 160, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_Customer As New EMVC.V_Object("Code_Customer", "کد مراجع", True, Table_Type.C_Customer, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
     ''' <summary>
     ''' Same pattern as Name_Consultant, keyed on Code_Customer. It must stay declared after
     ''' Code_Customer.
@@ -38,7 +38,7 @@ Public Class C_Session
     Public Property PaymentPOS As New EMVC.V_Object("PaymentPOS", "پرداخت POS", EMVC.V_Object.DataType._Money, 0, True, EMVC.V_Object.List_View_Type.Detail)
     Public Property Description As New EMVC.V_Object("Description", "توضیحات", EMVC.V_Object.DataType._String, 500, False, EMVC.V_Object.List_View_Type.Detail)
 
-    Public Property Code_Reservation As New EMVC.V_Object("Code_Reservation", "کد رزرو", False, 165, EMVC.V_Object.List_View_Type.Summary, False, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_Reservation As New EMVC.V_Object("Code_Reservation", "کد رزرو", False, Table_Type.C_Reservation, EMVC.V_Object.List_View_Type.Summary, False, EMVC.V_Object.DataType._ComboBox)
     ''' <summary>
     ''' Sums cash plus POS over every session with the same reservation code, this row included. A
     ''' row where either amount is NULL adds nothing. No match gives NULL, not 0. Example: sessions
@@ -51,7 +51,7 @@ Public Class C_Session
     ''' AlarmDate and Code_User_Alarm are not required, so IS_Alarm can be set without them.
     ''' </summary>
     Public Property AlarmDate As New EMVC.V_Object("AlarmDate", "تاریخ پیگیری", EMVC.V_Object.DataType._Date_Time, 0, False, EMVC.V_Object.List_View_Type.Detail)
-    Public Property Code_User_Alarm As New EMVC.V_Object("Code_User_Alarm", "کد کاربر پیگیری", False, 110, EMVC.V_Object.List_View_Type.Detail, False, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_User_Alarm As New EMVC.V_Object("Code_User_Alarm", "کد کاربر پیگیری", False, Table_Type.S_User_Setting, EMVC.V_Object.List_View_Type.Detail, False, EMVC.V_Object.DataType._ComboBox)
     Public Property AlarmDescription As New EMVC.V_Object("AlarmDescription", "توضیحات پیگیری", EMVC.V_Object.DataType._String, 500, False, EMVC.V_Object.List_View_Type.Detail)
     ''' <summary>
     ''' The second argument is the only difference from List_Disorders: 1 here, 0 there.
@@ -67,9 +67,9 @@ Public Class C_Session
 
     Public Property Date_Create As New EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", EMVC.V_Object.DataType._Date_Time, 0, True, EMVC.V_Object.List_View_Type.Detail)
     Public Property Date_Update As New EMVC.V_Object("Date_Update", "آخرین تغییرات", EMVC.V_Object.DataType._Date_Time, 0, True, EMVC.V_Object.List_View_Type.Detail)
-    Public Property Code_User As New EMVC.V_Object("Code_User", "کد کاربر", True, 110, EMVC.V_Object.List_View_Type.Detail, False, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_User As New EMVC.V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, EMVC.V_Object.List_View_Type.Detail, False, EMVC.V_Object.DataType._ComboBox)
     Public Property Save_Setting As New EMVC.V_Object("Save_Setting", "Save_Setting", EMVC.V_Object.DataType._String, 50, True, EMVC.V_Object.List_View_Type.Detail)
-    Public Property Code_Branch As New EMVC.V_Object("Code_Branch", "کد کلینیک", False, 101, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
+    Public Property Code_Branch As New EMVC.V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
 
     Public Sub New()
         Me.Z_Type = EMVC.Table_Type._Clinic_Session

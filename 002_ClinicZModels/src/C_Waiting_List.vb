@@ -14,7 +14,7 @@ Public Class C_Waiting_List : Inherits MVC_Classes
 
     Property Code_Waiting_List As New V_Object("Code_Waiting_List", "کد انتظار", V_Object.DataType.V_Decimal, 0, True, V_Object.List_View_Type.Normal)
     Property Date_Waiting_List As New V_Object("Date_Waiting_List", "تاریخ ثبت", V_Object.DataType.V_Date, 10, True, V_Object.List_View_Type.Normal)
-    Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, 150, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
+    Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, Table_Type.C_Consultant, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
 
     ''' <summary>
     ''' This is the same lookup as in C_Workshop. The string is interpolated once, while
@@ -42,8 +42,8 @@ Public Class C_Waiting_List : Inherits MVC_Classes
     Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.V_TinyINT, 0, True, V_Object.List_View_Type.Primary_Key)
     Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.V_Time, 0, True, V_Object.List_View_Type.Primary_Key)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.V_Time, 0, True, V_Object.List_View_Type.Primary_Key)
-    Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.Primary_Key, False, V_Object.DataType.V_Varchar)
+    Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Primary_Key, False, V_Object.DataType.V_Varchar)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.V_String, 50, True, V_Object.List_View_Type.Primary_Key)
-    Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
+    Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
 
 End Class

@@ -20,7 +20,7 @@ Public Class C_WorkHour_List
     Public Property Code_WorkHour_List As New V_Object("Code_WorkHour_List", "کد برنامه", DataType.CodeDefault, 0, True, List_View_Type.IS_Master)
     Public Property Date_WorkHour_List As New V_Object("Date_WorkHour_List", "اول هفته", DataType.Date, 10, True, List_View_Type.IS_Master)
     Public Property Date_WorkHour As New V_Object("Date_WorkHour", "تاریخ میلادی", DataType.Time, 0, , List_View_Type.SYS1)
-    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, 150, List_View_Type.SYS1, data_Type:=DataType.Int64)
+    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, Table_Type.C_Consultant, List_View_Type.SYS1, data_Type:=DataType.Int64)
     ''' <summary>
     ''' Same ordering rule as in C_Meeting: Code_Consultant must be initialized before this property
     ''' reads its DB_Name.
@@ -31,9 +31,9 @@ Public Class C_WorkHour_List
     Public Property Status As New V_Object("Status", "وضعیت", DataType.Enum_, 0, , List_View_Type.SYS1)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", DataType.Time, 0, , List_View_Type.SYS1)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", DataType.Time, 0, , List_View_Type.SYS1)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 110, List_View_Type.SYS1, False)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, List_View_Type.SYS1, False)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", , 50, , List_View_Type.SYS1)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, List_View_Type.SYS1, data_Type:=DataType.Int64)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, List_View_Type.SYS1, data_Type:=DataType.Int64)
 
     ''' <summary>
     ''' Both arguments are numeric types, so interpolating them puts only numbers into the SQL.

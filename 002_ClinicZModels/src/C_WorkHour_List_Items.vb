@@ -22,7 +22,7 @@ Public Class C_WorkHour_List_Items
         Z_Category = Category.Clinic
     End Sub
     Public Property ID_Session As New V_Object("ID_Session", "کد", DataType.CodeDefault, 0, True, List_View_Type.IS_Master)
-    Public Property Code_WorkHour_List As New V_Object("Code_WorkHour_List", "کد برنامه", True, 182, List_View_Type.SYS1, False)
+    Public Property Code_WorkHour_List As New V_Object("Code_WorkHour_List", "کد برنامه", True, Table_Type.C_WorkHour_List, List_View_Type.SYS1, False)
     Public Property DayWeek As New V_Object("DayWeek", "روز هفته", DataType.Enum_, 0, True, List_View_Type.IS_Master)
     Public Property Code_SL_WorkHour As New V_Object("Code_SL_WorkHour", "ساعت کاری", True, Noe_Child.SL_WorkHour, List_View_Type.IS_Master)
 

@@ -15,8 +15,8 @@ Public Class C_Workshop_Items : Inherits MVC_Classes
         Z_Name_TMP = "C_Workshop_Items_TMP"
     End Sub
     Property ID_Workshop As New V_Object("ID_Workshop", "کد", EMVC.V_Object.DataType.V_Decimal, 0, True, V_Object.List_View_Type.Normal)
-    Property Code_Workshop As New V_Object("Code_Workshop", "کد کلاس", True, 175, V_Object.List_View_Type.Primary_Key, False, V_Object.DataType.V_Varchar)
-    Property Code_Customer As New V_Object("Code_Customer", "کد مراجع", False, 160, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
+    Property Code_Workshop As New V_Object("Code_Workshop", "کد کلاس", True, Table_Type.C_Workshop, V_Object.List_View_Type.Primary_Key, False, V_Object.DataType.V_Varchar)
+    Property Code_Customer As New V_Object("Code_Customer", "کد مراجع", False, Table_Type.C_Customer, V_Object.List_View_Type.Primary_Key, True, V_Object.DataType.V_Varchar)
 
     ''' <summary>
     ''' This string is built during construction and reads Code_Customer.DB_Name, so keep it

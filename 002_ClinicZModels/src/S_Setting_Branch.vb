@@ -43,7 +43,7 @@ Public Class S_Setting_Branch
         ' expression.
         Code_S_Setting_Branch = New V_Object("Code_S_Setting_Branch", "کد", V_Object.DataType.V_Identity, 0, True, V_Object.List_View_Type.Both)
         IS_P_UNIQ = New V_Object("IS_P_UNIQ", "یکتا بودن کالا در فاکتور", V_Object.DataType.V_Bit, 0, False, V_Object.List_View_Type.List)
-        Code_Branch = New V_Object("Code_Branch", "کد کلینیک", True, 101, V_Object.List_View_Type.List, True, V_Object.DataType.V_Integar)
+        Code_Branch = New V_Object("Code_Branch", "کد کلینیک", True, Table_Type.S_Branch, V_Object.List_View_Type.List, True, V_Object.DataType.V_Integar)
         OrderStatusId = New V_Object("OrderStatusId", "وضعیت فاکتور", V_Object.DataType.V_Byte, 1, False, V_Object.List_View_Type.List)
         IS_Discount_Order = New V_Object("IS_Discount_Order", "فعال بودن تخفیف فاکتور", V_Object.DataType.V_Bit, 0, False, V_Object.List_View_Type.List)
         TOP_COUNT = New V_Object("TOP_COUNT", "تعداد نمایش لیست", V_Object.DataType.V_Int, 0, False, V_Object.List_View_Type.List)
@@ -55,7 +55,7 @@ Public Class S_Setting_Branch
         Status = New V_Object("Status", "وضعیت", V_Object.DataType.V_Int, 0, True, V_Object.List_View_Type.List)
         Date_Create = New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.V_Date, 0, True, V_Object.List_View_Type.List)
         Date_Update = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.V_Date, 0, True, V_Object.List_View_Type.List)
-        Code_User = New V_Object("Code_User", "کد کاربر", True, 110, V_Object.List_View_Type.List, False, V_Object.DataType.V_Integar)
+        Code_User = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.List, False, V_Object.DataType.V_Integar)
         ' From here on the captions equal the column names rather than a display text.
         Save_Setting = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.V_String, 50, True, V_Object.List_View_Type.List)
         SMS_Provider = New V_Object("SMS_Provider", "SMS_Provider", V_Object.DataType.V_Int, 1, True, V_Object.List_View_Type.List)

@@ -18,7 +18,7 @@ Public Class S_User_Log
         ID_Log = New V_Object("ID_Log", "کد", V_Object.DataType.V_Identity, 0, True, V_Object.List_View_Type.Both)
         ' A byte column, wide enough for the LogTypes values 0 to 3.
         LogType = New V_Object("LogType", "نوع", V_Object.DataType.V_Byte, 0, True, V_Object.List_View_Type.List)
-        Code_User = New V_Object("Code_User", "کد کاربر", False, 110, V_Object.List_View_Type.Both, False, V_Object.DataType.V_Integar)
+        Code_User = New V_Object("Code_User", "کد کاربر", False, Table_Type.S_User_Setting, V_Object.List_View_Type.Both, False, V_Object.DataType.V_Integar)
         Name_Version = New V_Object("Name_Version", "نسخه", V_Object.DataType.V_String, 15, True, V_Object.List_View_Type.Both)
         IP_Log = New V_Object("IP_Log", "آیپی", V_Object.DataType.V_String, 16, True, V_Object.List_View_Type.Both)
         PC_Name = New V_Object("PC_Name", "نام کامپیوتر", V_Object.DataType.V_String, 30, True, V_Object.List_View_Type.Both)

@@ -10,7 +10,7 @@ Imports Clinic.Z_Models.MVC_Classes
 Public Class Web_Reservation
     Inherits MVC_Classes
     Public Property Code_Reservation As New V_Object("Code_Reservation", "کد", DataType.Int, 0, List_View:=List_View_Type.Display)
-    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, 150, List_View_Type.Hiden, True, DataType.Int16)
+    Public Property Code_Consultant As New V_Object("Code_Consultant", "کد مشاور", True, Table_Type.C_Consultant, List_View_Type.Hiden, True, DataType.Int16)
     ''' <summary>
     ''' This is a correlated subquery, not a column. It reads the consultant's LastName through the
     ''' row alias Table_TMP, so C_Consultant must use the same Code_Consultant column name. VB runs
@@ -34,7 +34,7 @@ Public Class Web_Reservation
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", DataType.DateTime, List_View:=List_View_Type.Hiden)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", DataType.DateTime, List_View:=List_View_Type.Hiden)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", DataType.String, 50, List_View:=List_View_Type.Hiden)
-    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, 101, List_View_Type.Hiden, True, DataType.Int16)
+    Public Property Code_Branch As New V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, List_View_Type.Hiden, True, DataType.Int16)
 
     Sub New()
         ' This must match the Web_Reservation case in Load_Class.

@@ -17,7 +17,7 @@ Public Class Web_Reservation_Items
         IS_Identity = True
     End Sub
     Public Property ID_Reservation_Items() As New V_Object("ID_Reservation_Items", "کد", DataType.Z_Int, , True)
-    Public Property Code_Reservation() As New V_Object("Code_Reservation", "کد رزرو", True, 400, List_View_Type.Tanzimat_UserList, True)
+    Public Property Code_Reservation() As New V_Object("Code_Reservation", "کد رزرو", True, Table_Type.Web_Reservation, List_View_Type.Tanzimat_UserList, True)
     Public Property ID_Session As New V_Object("ID_Session", "کد", DataType.Z_Int, , True)
     Public Property DayWeek As New V_Object("DayWeek", "روز هفته", DataType.Z_TinyInt, , True)
     Public Property Code_SL_WorkHour() As New V_Object("Code_SL_WorkHour", "ساعت کاری", True, Noe_Child.SL_WorkHour)
