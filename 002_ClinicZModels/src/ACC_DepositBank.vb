@@ -19,7 +19,7 @@ Public Class ACC_DepositBank
         Me.Z_Name_Caption = "'واریز شماره ' + Ltrim(Code_DepositBank)"
         Me.Z_Name_Form = "Form_ACC_DepositBank"
         Me.IS_Print = True
-        Me.Z_Category = EMVC.Category.Acountant
+        Me.Z_Category = Category.ACC
     End Sub
     Public Property Code_DepositBank As New V_Object("Code_DepositBank", "کد واریز به بانک", V_Object.DataType.Integer_, , True, V_Object.List_View_Type.Visible)
     Public Property Code_Bank As New V_Object("Code_Bank", "کد بانک", True, Table_Type.ACC_Bank, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)

@@ -16,16 +16,16 @@ Public Class ACC_PaymentReturn
         Me.Z_Name_Caption = "'رسید شماره ' + Ltrim(Code_PaymentReturn)"
         Me.Z_Name_Form = "form_ACC_PaymentReturn"
         Me.IS_Identity = True
-        Me.Z_Category = EMVC.Category.Acountant
+        Me.Z_Category = Category.ACC
     End Sub
 
     Public Property Code_PaymentReturn As New V_Object("Code_PaymentReturn", "کد رسید برگشت", V_Object.DataType.Integer_, , True, V_Object.List_View_Type.Visible)
     Public Property Date_PaymentReturn As New V_Object("Date_PaymentReturn", "تاریخ", V_Object.DataType.PersianDate, , True, V_Object.List_View_Type.Visible)
     ''' <summary>
-    ''' The linked lookup here comes from the EMVC.Noe_Child enum rather than a plain number,
+    ''' The linked lookup here comes from the Noe_Child enum rather than a plain number,
     ''' and no DataType argument is passed.
     ''' </summary>
-    Public Property Code_SL_Return As New V_Object("Code_SL_Return", "علت برگشت", True, EMVC.Noe_Child.AccountDocumentarySL, V_Object.List_View_Type.Visible)
+    Public Property Code_SL_Return As New V_Object("Code_SL_Return", "علت برگشت", True, Noe_Child.SL_Return, V_Object.List_View_Type.Visible)
     Public Property PriceReturn As New V_Object("PriceReturn", "مبلغ", V_Object.DataType.Money, , True, V_Object.List_View_Type.Visible)
     Public Property Code_Reservation As New V_Object("Code_Reservation", "کد رزرو", False, Table_Type.C_Reservation, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)
     Public Property Code_Session As New V_Object("Code_Session", "کد جلسه", False, Table_Type.C_Session, V_Object.List_View_Type.Visible, True, V_Object.DataType.String_)

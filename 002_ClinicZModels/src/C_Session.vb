@@ -72,14 +72,14 @@ Public Class C_Session
     Public Property Code_Branch As New EMVC.V_Object("Code_Branch", "کد کلینیک", False, Table_Type.S_Branch, EMVC.V_Object.List_View_Type.Detail, True, EMVC.V_Object.DataType._ComboBox)
 
     Public Sub New()
-        Me.Z_Type = EMVC.Table_Type._Clinic_Session
+        Me.Z_Type = Table_Type.C_Session
         Me.Z_Caption = "جلسه مشاوره"
         Me.Z_Name_Table = "C_Session"
         Me.Z_Name_PK = "Code_Session"
         Me.Z_Name_Caption = "'جلسه ' + Ltrim(Code_Session) "
         Me.Z_Name_Form = "Form_C_Session"
         Me.IS_Identity = True
-        Me.Z_Category = EMVC.Category._Patients
+        Me.Z_Category = Category.Clinic
     End Sub
 
 End Class

@@ -11,7 +11,7 @@ Public Class C_Session_Items
     Public Property Code_SL_Problems As V_Object
     Public Property Code_SL_Disorders As V_Object
     Public Sub New()
-        Z_Type = EMVC.Table_Type.Primary_Session
+        Z_Type = Table_Type.C_Session_Items
         Z_Caption = "جلسه مشاوره"
         Z_Name_Table = "C_Session_Items"
         Z_Name_PK = "ID_Session"
@@ -24,8 +24,8 @@ Public Class C_Session_Items
         Code_Session = New V_Object("Code_Session", "کد جلسه", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_List, _max_Length:=170 , _TypeObject:=EMVC.V_Object.DataType.NVarChar)
         ' The problem and disorder fields appear only in the view, each picking from its own
         ' drop-down list.
-        Code_SL_Problems = New V_Object("Code_SL_Problems", "مشکل", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_View, _Noe_Child:=EMVC.Noe_Child.Drop_Down_165)
-        Code_SL_Disorders = New V_Object("Code_SL_Disorders", "اختلال", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_View, _Noe_Child:=EMVC.Noe_Child.Drop_Down_166)  
+        Code_SL_Problems = New V_Object("Code_SL_Problems", "مشکل", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_View, _Noe_Child:=Noe_Child.SL_Problems)
+        Code_SL_Disorders = New V_Object("Code_SL_Disorders", "اختلال", _lst_View_Type:=EMVC.V_Object.List_View_Type.Only_View, _Noe_Child:=Noe_Child.SL_Disorders)  
 
         Me.IS_UserList = False
 		Z_Category = Category.Clinic

@@ -18,7 +18,7 @@ Public Class SMS_Send_OK
 	Public Property Save_Setting As V_Object
 
     Public Sub New()
-        Z_Type = EMVC.Table_Type.Tr_Header
+        Z_Type = Table_Type.SMS_Send_OK
         Z_Caption = "پیامک ارسالی"
         Z_Name_Table = "SMS_Send_OK"
         Z_Name_PK = "Code_Send_OK"

@@ -81,7 +81,7 @@ Public Class S_Setting_Branch
         ' stays valid only while the key is named Code_S_Setting_Branch.
         Z_Name_Caption = "'تنظیمات ' + ltrim(Code_S_Setting_Branch)"
         Z_Name_Form = "Form_S_Setting"
-        Z_Category = ERP.Public.EMVC.Category.Zmian
+        Z_Category = Category.Setting
         IS_UserList = False
 
     End Sub

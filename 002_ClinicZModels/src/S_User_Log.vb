@@ -33,7 +33,7 @@ Public Class S_User_Log
         Z_Name_PK = "ID_Log"
         Z_Name_Caption = "Name_Log"
         Z_Name_Form = "Form_S_User_Log"
-        Z_Category = ERP.Public.EMVC.Category.Zmian
+        Z_Category = Category.Setting
         IS_UserList = False
         ' Set here but not in S_Setting_Branch, although both keys are declared V_Identity.
         IS_Identity = True

@@ -10,25 +10,6 @@ Namespace ERP.Public
             Setting = 10
             ACC = 11
             Clinic = 12
-            Zmian = Setting
-            Accounting = ACC
-            Acountant = ACC
-            Master_Additional = Clinic
-            _Patients = Clinic
-        End Enum
-
-        ''' <summary>Table numbers written as EMVC.Table_Type.X (same values as MVC_Classes.Table_Type).</summary>
-        Enum Table_Type
-            _Clinic_Session = 170
-            Primary_Session = 171
-            Tr_Header = 301
-        End Enum
-
-        ''' <summary>Lookup-list numbers written as EMVC.Noe_Child.X (same values as MVC_Classes.Noe_Child).</summary>
-        Enum Noe_Child
-            AccountDocumentarySL = 105
-            Drop_Down_165 = 165
-            Drop_Down_166 = 166
         End Enum
 
         ''' <summary>Table number (MVC_Classes.Table_Type value) of the model.</summary>
