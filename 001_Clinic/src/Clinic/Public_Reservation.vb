@@ -25,7 +25,7 @@ Module Public_Reservation
         Dim Dt As New DataTable
         ' Only consultants with at least one reservation on or after MeDate become resources. If
         ' the query fails, the method returns and no calendar is shown.
-        If Data_Fill_Combo(150, Dt, String.Format(" AND {0} IN (SELECT {1} FROM {2} WHERE {3}>= '{4}')", _Reservation.Code_Consultant.DB_Name, _Reservation.Code_Consultant.DB_Name, _Reservation.Z_Name_Table, _Reservation.Date_Reservation.DB_Name, MeDate), Nothing) = False Then Exit Sub
+        If Data_Fill_Combo(MVC_Classes.Table_Type.C_Consultant, Dt, String.Format(" AND {0} IN (SELECT {1} FROM {2} WHERE {3}>= '{4}')", _Reservation.Code_Consultant.DB_Name, _Reservation.Code_Consultant.DB_Name, _Reservation.Z_Name_Table, _Reservation.Date_Reservation.DB_Name, MeDate), Nothing) = False Then Exit Sub
         If Dt IsNot Nothing Then
             For j As Integer = 0 To Dt.Rows.Count - 1
                 xTT_Resources.Add(New frm_Scheduler.Z_Resource(Dt.Rows(j).Item(0), Dt.Rows(j).Item(1)))

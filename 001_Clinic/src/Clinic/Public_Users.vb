@@ -39,10 +39,10 @@ Public Class Public_Users
             For Each c As MVC_Classes.Category In System.Enum.GetValues(GetType(MVC_Classes.Category))
                 ' The category is converted by number, so both Category enums must keep matching
                 ' values.
-                Dim xTyp_int As Integer = CInt(CInt(c).ToString) : Z_Form_Access.Add(New Form_Access(xTyp_int, c.ToString, xCls_MVC.Get_Category(CType(xTyp_int, MVC_Classes.Category)), CType(xTyp_int, ERP.Public.EMVC.Category))) : Cnt += 1
+                Dim xTyp_int As Integer = CInt(c) : Z_Form_Access.Add(New Form_Access(xTyp_int, c.ToString, xCls_MVC.Get_Category(c), CType(xTyp_int, ERP.Public.EMVC.Category))) : Cnt += 1
             Next
             For Each p As MVC_Classes.Table_Type In System.Enum.GetValues(GetType(MVC_Classes.Table_Type))
-                xCls_MVC = Mdl_Public.Load_Class(CInt(CInt(p).ToString))
+                xCls_MVC = Mdl_Public.Load_Class(p)
                 If xCls_MVC IsNot Nothing AndAlso xCls_MVC.IS_UserList Then
                     Dim tmp_access As New Form_Access(xCls_MVC.Z_Type, xCls_MVC.Z_Name_Form, xCls_MVC.Z_Caption, xCls_MVC.Z_Category)
                     ' An entry must be 4 characters long: a permission digit followed by the
