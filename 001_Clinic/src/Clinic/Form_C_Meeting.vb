@@ -1,11 +1,8 @@
 Imports Clinic.Z_Models
 Namespace Clinic
 Public Class Form_C_Meeting
-    ''------------------------------------------------2
     Dim xCls_Object As New C_Meeting
-        ''------------------------------------------------3
     Private Code_Data_Result As Double
-    ''------------------------------------------------8
     Public Sub New(Optional ByVal Code_Data As Long = 0, _
                                 Optional ByVal Code_User As Long = 0, _
                                 Optional ByVal Date_Start As Date = Nothing)
@@ -28,13 +25,11 @@ Public Class Form_C_Meeting
             Date_End.Miladi_Value = Date_Start
         End If
     End Sub
-    ''------------------------------------------------10
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' A code of 0 means a new appointment, so there is nothing to load.
         If Me.Code_Data = 0 Then Exit Sub
         L_Data()
     End Sub
-        ''------------------------------------------------13
     Private Sub L_Data() Handles Me.Z_L_Data
         If Me.Code_Data = 0 Then
         Else
@@ -54,7 +49,6 @@ Public Class Form_C_Meeting
             Code_Branch.Enabled = False
         End If
     End Sub
-                ''------------------------------------------------14
     Private Sub S_Data(ByRef ID_IDENTITY As Double, ByRef Result As Boolean) Handles Me.Z_S_Data
         Dim xSave_Object As New C_Meeting
         With xSave_Object
