@@ -1,6 +1,5 @@
 Imports Clinic.Z_Models
 Imports ERP
-Imports ERP.EClinics
 
 Namespace Clinic
 Public Class Form_ACC_Cashier

@@ -1,6 +1,3 @@
-Imports System.Windows.Forms
-Imports ERP.IDATA
-Imports ERP.Data.Tab
 Imports ERP.Data
 Imports Clinic.Z_Models
 

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Namespace Clinic
 ''' <summary>
 ''' Clinic-namespace wrapper that exposes the shared grid control unchanged.

@@ -1,6 +1,4 @@
-Imports System.Windows.Forms
 Imports ERP.Data
-Imports ERP.Data.Edit
 Imports Clinic.Z_Models
 
 Namespace Clinic

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports ERP.Data
 Imports Clinic.Z_Models
 

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-Imports ERP.Data.Tab
 Namespace Clinic
 ''' <summary>
 ''' Tree picker; the constructor attaches the shared base handlers for name, data set, max code,
