@@ -93,11 +93,10 @@ Partial Module Public_Sync
                         CLSRes.Code_Reservation.Set_Param(xPA, DT.Rows(I)(CLSP.ID_Sanad.DB_Name), False)
                         CLSRes.PaymentOnline.Set_Param(xPA, DT.Rows(I)(CLSP.Price.DB_Name), False)
                         CLSRes.Code_Online.Set_Param(xPA, DT.Rows(I)(CLSP.RRN.DB_Name), False)
-                        Dim SQL_Order As String = CLSRes.SQL_Update_RND
                         Dim ID_Result As Double
                         ' The server is told a payment was applied only after the local update
                         ' changed a row.
-                        If Data_Data_PR(SQL_Order, xPA, ID_Result) AndAlso ID_Result > 0 Then
+                        If Data_Data_PR(CLSRes.SQL_Update_RND, xPA, ID_Result) AndAlso ID_Result > 0 Then
                             SyncData.Update_ForPay(ERP.Public.Public_Main.Zip(CStr(DT.Rows(I)(CLSP.ID_Sanad.DB_Name)), "CC", KeyWordEnc))
                         End If
                     Next
