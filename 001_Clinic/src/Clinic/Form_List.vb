@@ -22,7 +22,7 @@ Public Class Form_List
     Private ReadOnly Chosen_Codes As New List(Of Long), Chosen_Names As New List(Of String)
 
     Sub New(ByVal xTable_Type As MVC_Classes.Table_Type, Optional ByVal IS_Select As Boolean = False, Optional ByRef Return_Code As Double = 0, Optional ByVal Z_SQL_Option As String = Nothing, Optional ByVal SelectedIndex As Integer = 1, Optional ByVal IS_View_Only As Boolean = False, Optional ByVal IS_Multi_Select As Boolean = False, Optional ByRef Code_Data_List As List(Of Long) = Nothing, Optional ByRef Data_Name_List As List(Of String) = Nothing)
-        xCls_Object = MVC_MDLS.Load_Class(xTable_Type)
+        xCls_Object = Mdl_Public.Load_Class(xTable_Type)
         Me.Z_SQL_Option = Z_SQL_Option : Me.IS_Multi_Select = IS_Multi_Select : Find_Index = SelectedIndex
         Text = xCls_Object.Z_Caption
         Size = New Size(900, 500)

@@ -175,7 +175,7 @@ Module Public_Data
     ''' <summary>Code (column 0) and caption (column 1) of the rows of a table type that pass SQL_Option.</summary>
     Public Function Data_Fill_Combo(Table As Integer, ByRef Dt As DataTable, Optional SQL_Option As String = Nothing, Optional p4 As Object = Nothing) As Boolean
         Try
-            Dim xCls As EMVC = MVC_MDLS.Load_Class(Table)
+            Dim xCls As EMVC = Z_Models.Mdl_Public.Load_Class(Table)
             Dt = DB.Get_Table("SELECT " & xCls.Z_Name_PK & ", " & xCls.Z_Name_Caption & " AS Name" & From_Table(xCls) & Where_Text(SQL_Option) &
                               " ORDER BY " & xCls.Z_Name_PK)
             Return True

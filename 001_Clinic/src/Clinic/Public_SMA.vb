@@ -82,7 +82,7 @@ Module Public_SMA
     ''' </summary>
     Public Sub MVC_Load_SQL(ByVal xTable_Type As Z_Models.MVC_Classes.Table_Type)
         Dim xCls_Object As New Z_Models.MVC_Classes
-        xCls_Object = MVC_MDLS.Load_Class(xTable_Type)
+        xCls_Object = Z_Models.Mdl_Public.Load_Class(xTable_Type)
         Clipboard.SetText(xCls_Object.Create_Table)
         Clipboard.SetText(xCls_Object.Create_Save_Params())
         Clipboard.SetText(xCls_Object.Create_Save_Params_ERP())

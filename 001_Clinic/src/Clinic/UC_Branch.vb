@@ -6,7 +6,7 @@ Public Class UC_Branch : Inherits UC_Lists
     Sub New()
         ' Table_Type must be set before Load_Class, which builds the model from it.
         Table_Type = Z_Models.MVC_Classes.Table_Type.S_Branch
-        MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+        MVC_Classes = Mdl_Public.Load_Class(Table_Type)
         AddHandler Z_Get_Data_Name, AddressOf UC_Evet_Get_Data_Name
         AddHandler Z_Get_Data_Set, AddressOf UC_Evet_Get_Data_Set
         AddHandler Z_Get_Max_Code, AddressOf UC_Evet_Get_Max_Code

@@ -10,12 +10,12 @@ Public Class UC_List_Multi : Inherits ERP.Tools.UC_List_Multi
     Private Sub UC_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Zero means no type was set, so the constructor's model is kept.
         If Table_Type <> 0 Then
-            MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+            MVC_Classes = Mdl_Public.Load_Class(Table_Type)
         End If
     End Sub
     Public Sub New()
         ' Table_Type is still 0 here; properties are assigned after the constructor.
-        MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+        MVC_Classes = Mdl_Public.Load_Class(Table_Type)
     End Sub
 
     Private Sub UC_Z_Get_List_Data(ByVal Sender As UC_List_Multi, _
@@ -26,7 +26,7 @@ Public Class UC_List_Multi : Inherits ERP.Tools.UC_List_Multi
         Dim dt As New DataTable
         ' Covers a click that arrives before the model was loaded.
         If Sender.MVC_Classes Is Nothing Then
-            Sender.MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+            Sender.MVC_Classes = Mdl_Public.Load_Class(Table_Type)
         End If
         IS_OK = Public_Data.Data_List(Sender.MVC_Classes, dt)
         If IS_OK = True Then

@@ -9,7 +9,7 @@ Public Class UC_Lists
     Private Sub UC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' A zero Table_Type skips loading and keeps the base model.
         If Table_Type Then
-            MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+            MVC_Classes = Mdl_Public.Load_Class(Table_Type)
         End If
     End Sub
 End Class

@@ -5,7 +5,7 @@ Namespace Clinic
 Public Class UC_SH : Inherits UC_Lists
     Public Sub New()
         ' Loaded in the constructor so MVC_Classes is set before any click reads its Z_Type.
-        MVC_Classes = MVC_MDLS.Load_Class(Table_Type)
+        MVC_Classes = Mdl_Public.Load_Class(Table_Type)
         AddHandler Z_Get_Data_Name, AddressOf UC_Evet_Get_Data_Name
         AddHandler Z_Get_Data_Set, AddressOf UC_Evet_Get_Data_Set
         AddHandler Z_Get_Max_Code, AddressOf UC_Evet_Get_Max_Code
