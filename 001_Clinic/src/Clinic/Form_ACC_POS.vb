@@ -34,9 +34,9 @@ Public Class Form_ACC_POS
 
         ' A fresh object is filled here, so xCls_Object keeps the Code_POS and Date_Create read by
         ' L_Data.
-        Dim xCls_Object_Copy As New Z_Models.ACC_POS
+        Dim xSave_Object As New Z_Models.ACC_POS
 
-        With xCls_Object_Copy
+        With xSave_Object
             '  :: Extract the WinForm Data
             .IP_POS.Value = Me.IP_POS.Value
             .Name_POS.Value = Me.Name_POS.Value
@@ -64,7 +64,7 @@ Public Class Form_ACC_POS
             .Save_Setting.Value = PM_Save_Setting(Nothing)
         End With
         'Call Record
-        Result = Data_Set(xCls_Object_Copy, Code_Data, Nothing, ID_IDENTITY)
+        Result = Data_Set(xSave_Object, Code_Data, Nothing, ID_IDENTITY)
         Code_Data_Result = ID_IDENTITY
 
     End Sub

@@ -33,8 +33,8 @@ Public Class Form_C_Waiting_List
     Private Sub Save_Data(ByRef ID_IDENTITY As Double, ByRef Result As Boolean) Handles MyBase.Z_S_Data
         ' Building a fresh object on each save leaves xCls_Object holding the loaded record, which
         ' the edit branch copies from.
-        Dim xCls_clone As New Z_Models.C_Waiting_List
-        With xCls_clone
+        Dim xSave_Object As New Z_Models.C_Waiting_List
+        With xSave_Object
             .Code_Consultant.Value = Code_Consultant.Value
             .Code_SL_Type.Value = Code_SL_Type.Value
             .FirstName.Value = FirstName.Value
@@ -62,7 +62,7 @@ Public Class Form_C_Waiting_List
             .Date_Update.Value = Now()
             .Save_Setting.Value = PM_Save_Setting(Nothing)
         End With
-        Result = Data_Set(xCls_clone, Code_Data, Nothing, ID_IDENTITY)
+        Result = Data_Set(xSave_Object, Code_Data, Nothing, ID_IDENTITY)
         Code_Data_Result = ID_IDENTITY
     End Sub
 #End Region
