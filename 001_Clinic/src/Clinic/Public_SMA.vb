@@ -92,9 +92,9 @@ Module Public_SMA
     ''' A given DataSet is shown directly. Otherwise the viewer reads the Dashboard folder beside
     ''' the executable using the web-service database credentials.
     ''' </summary>
-    Public Sub Load_Dashboard(ByVal Meform As Form, Optional myDataTable As DataSet = Nothing)
-        If myDataTable IsNot Nothing Then
-            Dim Mofrm As New ERP.Tools.frm_D_Viewer(myDataTable)
+    Public Sub Load_Dashboard(ByVal Meform As Form, Optional myDataSet As DataSet = Nothing)
+        If myDataSet IsNot Nothing Then
+            Dim Mofrm As New ERP.Tools.frm_D_Viewer(myDataSet)
             Mofrm.Show(Meform)
         Else
             Dim xSQL_Conn As New ERP.Tools.Public_MDLS.SQL_Conn With {
